@@ -6,7 +6,7 @@ Partial Public Class Form1
     ''' Writes column 0 and column 2 of DataGridView1 as a tab-separated text file: one header line,
     ''' then one line per grid row, each line ending with a tab.
     ''' </summary>
-    Private Sub BaseflowDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BaseflowDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BaseflowDataToolStripMenuItem.Click
         ' Any runtime error skips to the next statement, so the cursor and the window title are
         ' still restored at the end even when writing fails.
         On Error Resume Next
@@ -77,7 +77,7 @@ Partial Public Class Form1
     ''' Same export as the baseflow one, but the second column written is column 3 instead of column
     ''' 2.
     ''' </summary>
-    Private Sub BFIIndexDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BFIIndexDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BFIIndexDataToolStripMenuItem.Click
         On Error Resume Next
 
         Me.Cursor = Cursors.WaitCursor
@@ -135,10 +135,57 @@ Partial Public Class Form1
 
     End Sub
     ''' <summary>
+    ''' Writes all four columns of DataGridView1 as a tab-separated text file, in the form of the two
+    ''' exports above.
+    ''' </summary>
+    Private Sub SaveResultToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveResultToolStripMenuItem.Click
+        SaveFileDialog1.Filter = "Text Files (*.txt)|*.txt"
+        SaveFileDialog1.Title = "Save Result"
+        SaveFileDialog1.FileName = ""
+        If SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Using sw As StreamWriter = New StreamWriter(SaveFileDialog1.FileName, False)
+            With Me.DataGridView1
+                For Each column As DataGridViewColumn In .Columns
+                    sw.Write(column.HeaderText & vbTab)
+                Next
+                sw.WriteLine()
+                For Each row As DataGridViewRow In .Rows
+                    For Each cell As DataGridViewCell In row.Cells
+                        sw.Write(cell.Value & vbTab)
+                    Next
+                    sw.WriteLine()
+                Next
+            End With
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Puts a Decimals outside 0 to 10 back to the old value and, when Filter changes, shows the
+    ''' filter in the status bar and only that filter's parameters in the grid.
+    ''' </summary>
+    Private Sub PropertyGridEx1_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles PropertyGridEx1.PropertyValueChanged
+        On Error Resume Next
+        If e.ChangedItem.Label = "Decimals" Then
+            If e.ChangedItem.Value > 10 Or e.ChangedItem.Value < 0 Then PropertyGridEx1.Item(2).Value = e.OldValue
+        End If
+        If e.ChangedItem.Label = "Filter" Then
+            ToolStripStatusLabel3.Text = PropertyGridEx1.Item(0).Value
+            ' The first parameter item of each filter, in the order of MyFunctions; the last filter's
+            ' parameters end at item 21.
+            Dim First() As Integer = {3, 5, 6, 7, 8, 10, 13, 14, 15, 19, 21, 22}
+            Dim f As Integer = Array.IndexOf(MyFunctions, PropertyGridEx1.Item(0).Value)
+            For i As Integer = 3 To 21
+                PropertyGridEx1.Item(i).Visible = (i >= First(f) And i < First(f + 1))
+            Next
+        End If
+        PropertyGridEx1.Refresh()
+    End Sub
+
+    ''' <summary>
     ''' Checks the Decimals property and, when Filter changes, rebuilds the batch table columns and
     ''' the ComboBox3 actions for the chosen method.
     ''' </summary>
-    Private Sub PropertyGridEx2_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs)
+    Private Sub PropertyGridEx2_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles PropertyGridEx2.PropertyValueChanged
         On Error Resume Next
 
         Me.Cursor = Cursors.WaitCursor
@@ -168,230 +215,7 @@ Partial Public Class Form1
             If DataGridView2.Rows.Count < 2 Or ans = vbYes Then
                 ToolStripStatusLabel2.Text = PropertyGridEx2.Item(0).Value
 
-                ' Every method keeps the same first three columns (Input File, Output Path, Result
-                ' File Name) at indexes 0 to 2, and coefficient columns start at index 3. The
-                ' ComboBox3 entries after the first three must match those column names exactly,
-                ' because the coefficient action finds its column by name.
-                Select Case e.ChangedItem.Value.ToString
-                    Case Is = "Local Minimum Method"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("N", "N")
-                        DataGridView2.Columns.Add("f", "f")
-                        DataGridView2.Columns(3).Width = 50
-                        DataGridView2.Columns(4).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("N")
-                        ComboBox3.Items.Add("f")
-
-
-                    Case Is = "Fixed Interval Method"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("N", "N")
-                        DataGridView2.Columns(3).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("N")
-
-
-                    Case Is = "Sliding Interval Method"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("N", "N")
-                        DataGridView2.Columns(3).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("N")
-
-                    Case Is = "RDF - One-Parameter Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("k", "k")
-                        DataGridView2.Columns(3).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("k")
-
-                    Case Is = "RDF - Two-Parameter Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("k", "k")
-                        DataGridView2.Columns.Add("C", "C")
-                        DataGridView2.Columns(3).Width = 50
-                        DataGridView2.Columns(4).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("k")
-                        ComboBox3.Items.Add("C")
-
-                    Case Is = "RDF - IHACRES"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("k", "k")
-                        DataGridView2.Columns.Add("C", "C")
-                        DataGridView2.Columns.Add("Alpha", "Alpha")
-                        DataGridView2.Columns(3).Width = 50
-                        DataGridView2.Columns(4).Width = 50
-                        DataGridView2.Columns(5).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("k")
-                        ComboBox3.Items.Add("C")
-                        ComboBox3.Items.Add("Alpha")
-
-
-                    Case Is = "RDF - BFLOW - Lynie & Holick Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("Alpha", "Alpha")
-                        DataGridView2.Columns(3).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("Alpha")
-
-                    Case Is = "RDF - Champman Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("Alpha", "Alpha")
-                        DataGridView2.Columns(3).Width = 50
-
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("Alpha")
-
-
-                    Case Is = "RDF - Furey & Gupta Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("Y", "Y")
-                        DataGridView2.Columns.Add("C1", "C1")
-                        DataGridView2.Columns.Add("C3", "C3")
-                        DataGridView2.Columns.Add("d", "d")
-                        DataGridView2.Columns(3).Width = 50
-                        DataGridView2.Columns(4).Width = 50
-                        DataGridView2.Columns(5).Width = 50
-                        DataGridView2.Columns(6).Width = 50
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("Y")
-                        ComboBox3.Items.Add("C1")
-                        ComboBox3.Items.Add("C3")
-                        ComboBox3.Items.Add("d")
-
-                    Case Is = "RDF - Eckhardt Algorithm"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-                        DataGridView2.Columns.Add("Alpha", "Alpha")
-                        DataGridView2.Columns.Add("BFI(max)", "BFI(max)")
-                        DataGridView2.Columns(3).Width = 50
-                        DataGridView2.Columns(4).Width = 50
-
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("Alpha")
-                        ComboBox3.Items.Add("BFI(max)")
-
-                    Case Is = "RDF - EWMA"
-
-                        DataGridView2.Columns.Clear()
-                        DataGridView2.Columns.Add("Input File", "Input File")
-                        DataGridView2.Columns.Add("Output Path", "Output Path")
-                        DataGridView2.Columns.Add("Result File Name", "Result File Name")
-                        DataGridView2.Columns(2).Width = 120
-
-                        DataGridView2.Columns.Add("Alpha", "Alpha")
-
-                        DataGridView2.Columns(3).Width = 50
-
-
-                        ComboBox3.Items.Clear()
-                        ComboBox3.Items.Add("Import Input Files")
-                        ComboBox3.Items.Add("Set Result Files Path")
-                        ComboBox3.Items.Add("Set Result Files Name")
-                        ComboBox3.Items.Add("Alpha")
-
-
-                End Select
-
-                Dim i As Integer
-
-                ' Sorting is switched off on every column, so clicking a header never reorders the
-                ' batch rows.
-                For i = 0 To DataGridView2.Columns.Count - 1
-                    DataGridView2.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
-                Next i
+                Call BuildBatchTable(e.ChangedItem.Value.ToString)
 
             End If
         End If
@@ -402,12 +226,243 @@ Partial Public Class Form1
         Me.Cursor = Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' Builds the batch table's columns and the ComboBox3 actions for the chosen filter.
+    ''' </summary>
+    Sub BuildBatchTable(ByVal Filter As String)
+        On Error Resume Next
+        ' Every method keeps the same first three columns (Input File, Output Path, Result
+        ' File Name) at indexes 0 to 2, and coefficient columns start at index 3. The
+        ' ComboBox3 entries after the first three must match those column names exactly,
+        ' because the coefficient action finds its column by name.
+        Select Case Filter
+            Case Is = "Local Minimum Method"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("N", "N")
+                DataGridView2.Columns.Add("f", "f")
+                DataGridView2.Columns(3).Width = 50
+                DataGridView2.Columns(4).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("N")
+                ComboBox3.Items.Add("f")
+
+
+            Case Is = "Fixed Interval Method"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("N", "N")
+                DataGridView2.Columns(3).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("N")
+
+
+            Case Is = "Sliding Interval Method"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("N", "N")
+                DataGridView2.Columns(3).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("N")
+
+            Case Is = "RDF - One-Parameter Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("k", "k")
+                DataGridView2.Columns(3).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("k")
+
+            Case Is = "RDF - Two-Parameter Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("k", "k")
+                DataGridView2.Columns.Add("C", "C")
+                DataGridView2.Columns(3).Width = 50
+                DataGridView2.Columns(4).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("k")
+                ComboBox3.Items.Add("C")
+
+            Case Is = "RDF - IHACRES"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("k", "k")
+                DataGridView2.Columns.Add("C", "C")
+                DataGridView2.Columns.Add("Alpha", "Alpha")
+                DataGridView2.Columns(3).Width = 50
+                DataGridView2.Columns(4).Width = 50
+                DataGridView2.Columns(5).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("k")
+                ComboBox3.Items.Add("C")
+                ComboBox3.Items.Add("Alpha")
+
+
+            Case Is = "RDF - BFLOW - Lynie & Holick Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("Alpha", "Alpha")
+                DataGridView2.Columns(3).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("Alpha")
+
+            Case Is = "RDF - Champman Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("Alpha", "Alpha")
+                DataGridView2.Columns(3).Width = 50
+
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("Alpha")
+
+
+            Case Is = "RDF - Furey & Gupta Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("Y", "Y")
+                DataGridView2.Columns.Add("C1", "C1")
+                DataGridView2.Columns.Add("C3", "C3")
+                DataGridView2.Columns.Add("d", "d")
+                DataGridView2.Columns(3).Width = 50
+                DataGridView2.Columns(4).Width = 50
+                DataGridView2.Columns(5).Width = 50
+                DataGridView2.Columns(6).Width = 50
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("Y")
+                ComboBox3.Items.Add("C1")
+                ComboBox3.Items.Add("C3")
+                ComboBox3.Items.Add("d")
+
+            Case Is = "RDF - Eckhardt Algorithm"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+                DataGridView2.Columns.Add("Alpha", "Alpha")
+                DataGridView2.Columns.Add("BFI(max)", "BFI(max)")
+                DataGridView2.Columns(3).Width = 50
+                DataGridView2.Columns(4).Width = 50
+
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("Alpha")
+                ComboBox3.Items.Add("BFI(max)")
+
+            Case Is = "RDF - EWMA"
+
+                DataGridView2.Columns.Clear()
+                DataGridView2.Columns.Add("Input File", "Input File")
+                DataGridView2.Columns.Add("Output Path", "Output Path")
+                DataGridView2.Columns.Add("Result File Name", "Result File Name")
+                DataGridView2.Columns(2).Width = 120
+
+                DataGridView2.Columns.Add("Alpha", "Alpha")
+
+                DataGridView2.Columns(3).Width = 50
+
+
+                ComboBox3.Items.Clear()
+                ComboBox3.Items.Add("Import Input Files")
+                ComboBox3.Items.Add("Set Result Files Path")
+                ComboBox3.Items.Add("Set Result Files Name")
+                ComboBox3.Items.Add("Alpha")
+
+
+        End Select
+
+        Dim i As Integer
+
+        ' Sorting is switched off on every column, so clicking a header never reorders the
+        ' batch rows.
+        For i = 0 To DataGridView2.Columns.Count - 1
+            DataGridView2.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
+        Next i
+    End Sub
+
 #Region "DataGridView2"
     ''' <summary>
     ''' Runs the batch action picked in ComboBox3: import files, set one output folder for all rows,
     ''' number the result names, or fill a coefficient column with one value.
     ''' </summary>
-    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox3.SelectedIndexChanged
         On Error Resume Next
 
         Me.Cursor = Cursors.WaitCursor
@@ -444,9 +499,9 @@ Partial Public Class Form1
                         DataGridView2.Rows(cc).Cells(0).Value = names(i)
 
 
-                        ' The last piece after splitting on backslashes is the bare file name. It
-                        ' gets the "Out_" prefix to form the default result name.
-                        temp3 = Split(names(i), "\")
+                        ' The last piece after splitting on the directory separator is the bare
+                        ' file name. It gets the "Out_" prefix to form the default result name.
+                        temp3 = Split(names(i), Path.DirectorySeparatorChar)
                         DataGridView2.Rows(cc).Cells(2).Value = "Out_" + temp3(UBound(temp3))
 
                         temp4 = DataGridView2.Rows(cc).Cells(2).Value
@@ -537,7 +592,7 @@ Partial Public Class Form1
     ''' Double-clicking an Input File cell picks a new input for that row and resets its result name
     ''' and output path. Double-clicking an Output Path cell picks a folder for that row only.
     ''' </summary>
-    Private Sub DataGridView2_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView2.CellDoubleClick
         On Error Resume Next
 
         Me.Cursor = Cursors.WaitCursor
@@ -558,7 +613,7 @@ Partial Public Class Form1
             DataGridView2.Rows(rowx).Cells(0).Value = OpenFileDialog1.FileName
 
             Dim temp4 As String
-            Dim temp3 As String() = Split(OpenFileDialog1.FileName.ToString, "\")
+            Dim temp3 As String() = Split(OpenFileDialog1.FileName.ToString, Path.DirectorySeparatorChar)
             DataGridView2.Rows(rowx).Cells(2).Value = "Out_" + temp3(UBound(temp3))
 
             temp = OpenFileDialog1.FileName

@@ -3,7 +3,7 @@ Imports System.Threading.Thread
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub DrawAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DrawAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DrawAllToolStripMenuItem.Click
         ' Errors skip only the failing statement. A cell that won't convert keeps the variable's
         ' previous value, so that row still gets plotted and the title and cursor are always
         ' restored.
@@ -34,7 +34,7 @@ Partial Public Class Form1
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub DrawPeriodToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DrawPeriodToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DrawPeriodToolStripMenuItem.Click
         If DataGridView1.Rows.Count < 3 Then
             MsgBox("No data for drawing.", MsgBoxStyle.Exclamation)
         Else

@@ -3,7 +3,7 @@ Imports System.Drawing.Imaging
 Partial Public Class Form1
     Inherits Form
 
-    Private Sub RunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RunToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RunToolStripMenuItem.Click
 
         ' With On Error Resume Next, any statement that fails (a cell that will not convert, a row
         ' index past the grid) is skipped and the next one runs. A failed step leaves its cells as
@@ -442,6 +442,17 @@ Partial Public Class Form1
         End With
         Text = _Text
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Saves Chart1 as an image file of the type chosen in the dialog.
+    ''' </summary>
+    Private Sub SaveGraphToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveGraphToolStripMenuItem.Click
+        Dim Formats() As ImageFormat = {ImageFormat.Png, ImageFormat.Jpeg, ImageFormat.Bmp}
+        SaveFileDialog1.Filter = "PNG Image (*.png)|*.png|JPEG Image (*.jpg)|*.jpg|Bitmap Image (*.bmp)|*.bmp"
+        SaveFileDialog1.Title = "Save Graph"
+        SaveFileDialog1.FileName = ""
+        If SaveFileDialog1.ShowDialog() = DialogResult.OK Then Chart1.SaveImage(SaveFileDialog1.FileName, Formats(SaveFileDialog1.FilterIndex - 1))
     End Sub
 
 End Class

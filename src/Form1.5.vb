@@ -4,7 +4,7 @@ Imports PropertyGridEx
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Any runtime error continues with the next statement, so a bad cell or file does not stop
         ' the batch. A failed assignment leaves its target with its previous value.
         On Error Resume Next
@@ -74,28 +74,7 @@ Partial Public Class Form1
 
                     Application.DoEvents()
 
-                    Dim sr = New StreamReader(DataGridView2.Rows(c).Cells(0).Value.ToString)
-                    Dim line As String = ""
-                    Dim text() As String
-                    line = sr.ReadLine() 'skip first line 
-                    ' The line read here is not skipped: the loop below adds it as the first data
-                    ' row.
-                    line = sr.ReadLine() 'skip second line 
-                    With DataGridView1
-                        .Rows.Clear()
-                        While Not (line Is Nothing)
-                            ' Expects the date in the first tab field and the flow in the second.
-                            ' Further fields are ignored.
-                            text = line.Split(Chr(9))
-                            .Rows.Add()
-                            ' Rows.Add inserts before the grid's trailing new row, so Count - 2 is
-                            ' the row just added. Cells receive the text as read, not numbers.
-                            .Rows(.Rows.Count - 2).Cells(0).Value = text(0).ToString 'alokace prvnimu prvku
-                            .Rows(.Rows.Count - 2).Cells(1).Value = text(1).ToString  'alokace druhemu prvku
-                            line = sr.ReadLine()
-                        End While
-                    End With
-                    sr.Close()
+                    Call ReadInputFile(DataGridView2.Rows(c).Cells(0).Value.ToString)
 
                     ' Later steps run only when this file was read. A missing input path skips the
                     ' file with no output and no message.
@@ -637,8 +616,8 @@ Partial Public Class Form1
 
                                     list = New List(Of Decimal)
 
-                                    For i = start - CInt((N / 2)) To N Step 1
-                                        list.Add(CDec(.Rows(den + start).Cells(1).Value))
+                                    For i = start - CInt((N / 2)) To start + CInt((N / 2)) Step 1
+                                        list.Add(CDec(.Rows(i).Cells(1).Value))
                                     Next
 
                                     list.Sort()
@@ -864,73 +843,113 @@ Partial Public Class Form1
             ' The working grid, the parameter grid and the chart are reset, so per-file values are
             ' not left on screen after the batch.
             DataGridView1.Rows.Clear()
-            With PropertyGridEx1
-                .Item.Clear()
-
-                Dim MyFunctions() As String = _
-                { _
-                "Local Minimum Method", _
-                "Fixed Interval Method", _
-                "Sliding Interval Method", _
-                "RDF - One-Parameter Algorithm", _
-                "RDF - Two-Parameter Algorithm", _
-                "RDF - IHACRES", _
-                "RDF - BFLOW - Lynie & Holick Algorithm", _
-                "RDF - Champman Algorithm", _
-                "RDF - Furey & Gupta Algorithm", _
-                "RDF - Eckhardt Algorithm", _
-                "RDF - EWMA" _
-                }
-
-
-                ' The parameter step writes by position: items 3 and 4 for local minimum, 5 and 6
-                ' for the interval methods, and 7 to 21 for the recursive filters in the order
-                ' below. Adding or reordering items shifts those indexes.
-                .Item.Add("Filter", "Local Minimum Method", False, "1. Filter Selection", "Select the filter for baseflow separation.", True)
-                .Item(.Item.Count - 1).Choices = (New PropertyGridEx.CustomChoices(MyFunctions, False))
-
-                .Item.Add("Trim", New Boolean, False, "2. Results Processing", "Parameter for setting of results trimming by real measured data.", True)
-                .Item(.Item.Count - 1).Value = True
-
-                .Item.Add("Decimals", New Integer, False, "2. Results Processing", "Parameter for setting of decimal places in results (from 0 to 10).", True)
-                .Item(.Item.Count - 1).Value = CInt(2)
-
-                .Item.Add("N", New Integer, False, "3. Filter", "Local Minimum Method - Number of Days", True)
-                .Item(.Item.Count - 1).Value = CInt(5)
-
-                .Item.Add("f", New Decimal, False, "3. Filter", "Local Minimum Method - Turning Point Test Factor", True)
-                .Item(.Item.Count - 1).Value = 0.9
-
-                .Item.Add("N", New Integer, False, "3. Filter", "Fixed Interval Method - Number of Days", False)
-                .Item(.Item.Count - 1).Value = CInt(5)
-
-                .Item.Add("N", New Integer, False, "3. Filter", "Sliding Interval Method - Number of Days", False)
-                .Item(.Item.Count - 1).Value = CInt(5)
-
-                .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - One-Parameter Algorithm - Filter coeficient", False)
-                .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - Two-Parameter Algorithm - Filter coeficient", False)
-                .Item.Add("C", New Decimal, False, "3. Filter", "Recursive Digital Filter - Two-Parameter Algorithm - Filter coeficient", False)
-                .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
-                .Item.Add("C", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
-                .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
-                .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - BFLOW - Lynie & Holick Algorithm - Filter coeficient", False)
-                .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - Champman Algorithm - Filter coeficient", False)
-                .Item.Add("Y", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
-                .Item.Add("C1", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
-                .Item.Add("C3", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
-                .Item.Add("d", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
-
-                .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - Eckhardt Algorithm - Filter coeficient", False)
-                .Item.Add("BFI(max)", New Decimal, False, "3. Filter", "Recursive Digital Filter - Eckhardt Algorithm - Filter coeficient", False)
-
-                .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - EWMA - Filter coeficient", False)
-
-                .Refresh()
-            End With
+            Call FillParameters()
             Me.Chart1.Series(0).Points.Clear()
             Me.Chart1.Series(1).Points.Clear()
             Me.Text = "BFI+ 3.0"
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The eleven filters, offered as the choices of both Filter entries.
+    ''' </summary>
+    Private MyFunctions() As String = _
+    { _
+    "Local Minimum Method", _
+    "Fixed Interval Method", _
+    "Sliding Interval Method", _
+    "RDF - One-Parameter Algorithm", _
+    "RDF - Two-Parameter Algorithm", _
+    "RDF - IHACRES", _
+    "RDF - BFLOW - Lynie & Holick Algorithm", _
+    "RDF - Champman Algorithm", _
+    "RDF - Furey & Gupta Algorithm", _
+    "RDF - Eckhardt Algorithm", _
+    "RDF - EWMA" _
+    }
+
+    ''' <summary>
+    ''' Reads an input file into DataGridView1: a header line, then one line a day with the date and
+    ''' the discharge separated by a tab, both kept as the text read.
+    ''' </summary>
+    Sub ReadInputFile(ByVal FileName As String)
+        On Error Resume Next
+        Dim sr = New StreamReader(FileName)
+        Dim line As String = ""
+        Dim text() As String
+        line = sr.ReadLine() 'skip first line 
+        ' The line read here is not skipped: the loop below adds it as the first data
+        ' row.
+        line = sr.ReadLine() 'skip second line 
+        With DataGridView1
+            .Rows.Clear()
+            While Not (line Is Nothing)
+                ' Expects the date in the first tab field and the flow in the second.
+                ' Further fields are ignored.
+                text = line.Split(Chr(9))
+                .Rows.Add()
+                ' Rows.Add inserts before the grid's trailing new row, so Count - 2 is
+                ' the row just added. Cells receive the text as read, not numbers.
+                .Rows(.Rows.Count - 2).Cells(0).Value = text(0).ToString 'alokace prvnimu prvku
+                .Rows(.Rows.Count - 2).Cells(1).Value = text(1).ToString  'alokace druhemu prvku
+                line = sr.ReadLine()
+            End While
+        End With
+        sr.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Fills PropertyGridEx1 with the filter choice, the result settings and the parameters of every
+    ''' filter, at start and after a batch.
+    ''' </summary>
+    Sub FillParameters()
+        With PropertyGridEx1
+            .Item.Clear()
+
+            ' The parameter step writes by position: items 3 and 4 for local minimum, 5 and 6
+            ' for the interval methods, and 7 to 21 for the recursive filters in the order
+            ' below. Adding or reordering items shifts those indexes.
+            .Item.Add("Filter", "Local Minimum Method", False, "1. Filter Selection", "Select the filter for baseflow separation.", True)
+            .Item(.Item.Count - 1).Choices = (New PropertyGridEx.CustomChoices(MyFunctions, False))
+
+            .Item.Add("Trim", New Boolean, False, "2. Results Processing", "Parameter for setting of results trimming by real measured data.", True)
+            .Item(.Item.Count - 1).Value = True
+
+            .Item.Add("Decimals", New Integer, False, "2. Results Processing", "Parameter for setting of decimal places in results (from 0 to 10).", True)
+            .Item(.Item.Count - 1).Value = CInt(2)
+
+            .Item.Add("N", New Integer, False, "3. Filter", "Local Minimum Method - Number of Days", True)
+            .Item(.Item.Count - 1).Value = CInt(5)
+
+            .Item.Add("f", New Decimal, False, "3. Filter", "Local Minimum Method - Turning Point Test Factor", True)
+            .Item(.Item.Count - 1).Value = 0.9
+
+            .Item.Add("N", New Integer, False, "3. Filter", "Fixed Interval Method - Number of Days", False)
+            .Item(.Item.Count - 1).Value = CInt(5)
+
+            .Item.Add("N", New Integer, False, "3. Filter", "Sliding Interval Method - Number of Days", False)
+            .Item(.Item.Count - 1).Value = CInt(5)
+
+            .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - One-Parameter Algorithm - Filter coeficient", False)
+            .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - Two-Parameter Algorithm - Filter coeficient", False)
+            .Item.Add("C", New Decimal, False, "3. Filter", "Recursive Digital Filter - Two-Parameter Algorithm - Filter coeficient", False)
+            .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
+            .Item.Add("C", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
+            .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - IHACRES - Filter coeficient", False)
+            .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - BFLOW - Lynie & Holick Algorithm - Filter coeficient", False)
+            .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - Champman Algorithm - Filter coeficient", False)
+            .Item.Add("Y", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
+            .Item.Add("C1", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
+            .Item.Add("C3", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
+            .Item.Add("d", New Decimal, False, "3. Filter", "Recursive Digital Filter - Furey & Gupta Algorithm - Filter coeficient", False)
+
+            .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - Eckhardt Algorithm - Filter coeficient", False)
+            .Item.Add("BFI(max)", New Decimal, False, "3. Filter", "Recursive Digital Filter - Eckhardt Algorithm - Filter coeficient", False)
+
+            .Item.Add("Alpha", New Decimal, False, "3. Filter", "Recursive Digital Filter - EWMA - Filter coeficient", False)
+
+            .Refresh()
+        End With
     End Sub
 
 End Class

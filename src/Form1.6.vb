@@ -2,6 +2,76 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Fills both parameter grids and builds the batch table for the default filter.
+    ''' </summary>
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call FillParameters()
+        ' Button1_Click and PropertyGridEx2_PropertyValueChanged read these entries by position.
+        With PropertyGridEx2
+            .Item.Add("Filter", MyFunctions(0), False, "1. Filter Selection", "Select the filter for baseflow separation.", True)
+            .Item(0).Choices = New PropertyGridEx.CustomChoices(MyFunctions, False)
+            .Item.Add("Trim", True, False, "2. Results Processing", "Parameter for setting of results trimming by real measured data.", True)
+            .Item.Add("Decimals", 2, False, "2. Results Processing", "Parameter for setting of decimal places in results (from 0 to 10).", True)
+            .Item.Add("Save", "Save All", False, "3. Results Saving", "Columns written to each result file.", True)
+            .Item(3).Choices = New PropertyGridEx.CustomChoices(New String() {"Save All", "Only Baseflow", "Only BFI Index"}, False)
+            .Refresh()
+        End With
+        Call BuildBatchTable(MyFunctions(0))
+    End Sub
+
+    ''' <summary>
+    ''' Reads an input file into the grid, lists its years for the chart, the first one chosen, and
+    ''' names the file in the caption. Cancelling the dialog leaves everything as it was.
+    ''' </summary>
+    Private Sub OpenDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDataToolStripMenuItem.Click
+        On Error Resume Next
+        OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt"
+        OpenFileDialog1.Title = "Open Data"
+        OpenFileDialog1.Multiselect = False
+        If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Call ReadInputFile(OpenFileDialog1.FileName)
+        ' The rows are in date order, so each year is listed once and in order.
+        ToolStripComboBox1.Items.Clear()
+        For i As Integer = 0 To DataGridView1.Rows.Count - 2
+            Dim iYear As Integer = CDate(DataGridView1.Rows(i).Cells(0).Value).Year
+            If Not ToolStripComboBox1.Items.Contains(iYear) Then ToolStripComboBox1.Items.Add(iYear)
+        Next
+        ToolStripComboBox1.SelectedIndex = 0
+        Me.Text = "BFI+ 3.0 - " + System.IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub CloseDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseDataToolStripMenuItem.Click
+        DataGridView1.Rows.Clear()
+        Chart1.Series(0).Points.Clear()
+        Chart1.Series(1).Points.Clear()
+        ToolStripComboBox1.Items.Clear()
+        ToolStripComboBox1.Text = ""
+        Me.Text = "BFI+ 3.0"
+    End Sub
+
+    ''' <summary>
+    ''' Closing the main window ends the program.
+    ''' </summary>
+    Private Sub CloseAMn10ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseAMn10ToolStripMenuItem.Click
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the user's manual, shipped beside the program, in the system's viewer. Mono cannot open
+    ''' a document by itself, so there xdg-open is asked for it.
+    ''' </summary>
+    Private Sub UsersManualToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsersManualToolStripMenuItem.Click
+        Dim Manual As String = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "README.md")
+        Try
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & Manual & """") Else Process.Start(Manual)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Checks the batch before a run, in this order: a separation method is chosen, the input grid
     ''' has rows, no cell is empty, every input file exists and every output folder exists. The
     ''' first failure shows a message, sets Kontrola to False and restores the default cursor. On
@@ -119,9 +189,10 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Opened modeless, so the chart stays usable while its settings are edited.
+    ''' Opened modeless, from Graph > Graph Settings or a double-click on the chart, so the chart
+    ''' stays usable while its settings are edited.
     ''' </summary>
-    Private Sub Chart1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.DoubleClick
+    Private Sub Chart1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.DoubleClick, SettingsToolStripMenuItem.Click
         GraphSettings.Show()
     End Sub
 
@@ -160,11 +231,11 @@ Partial Public Class Form1
         CalculationManagerToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton11.Click
         ParameterCalibrationToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton10.Click
         RunToolStripMenuItem.PerformClick()
     End Sub
 
@@ -173,7 +244,7 @@ Partial Public Class Form1
     ''' columns 1, 2 and 3 are minimum, mean and maximum. Source columns 1, 2 and 3 hold discharge,
     ''' baseflow and BFI index. The last source row is not read.
     ''' </summary>
-    Private Sub LongtermStatisticToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LongtermStatisticToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LongtermStatisticToolStripMenuItem.Click
         On Error Resume Next
         ' The caption is saved so it can be restored after processing.
         Dim y As String = Me.Text
