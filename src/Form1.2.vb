@@ -19,7 +19,8 @@ Partial Public Class Form1
         Chart1.Series(0).Points.Clear()
         Chart1.Series(1).Points.Clear()
         With DataGridView1
-            For t = 0 To .Rows.Count - 1
+            ' The grid's trailing new row holds no day, so it is left out.
+            For t = 0 To .Rows.Count - 2
                 DateX = .Rows(t).Cells(0).Value
                 Value1 = .Rows(t).Cells(1).Value
                 Value2 = .Rows(t).Cells(2).Value
