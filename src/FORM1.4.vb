@@ -455,6 +455,10 @@ Partial Public Class Form1
         For i = 0 To DataGridView2.Columns.Count - 1
             DataGridView2.Columns(i).SortMode = DataGridViewColumnSortMode.NotSortable
         Next i
+
+        ' Mono's grid loses its trailing new row when the columns are cleared, and the first
+        ' Rows.Add brings it back, so the imports find their rows at Count - 2.
+        If DataGridView2.Rows.Count = 0 Then DataGridView2.Rows.Add()
     End Sub
 
 #Region "DataGridView2"

@@ -612,7 +612,10 @@ Partial Public Class Form1
                                 ReDim nodes(N)
                                 count = CInt(DataGridView1.Rows.Count / N)
                                 MessageBox.Show(CStr(N))
-                                For start = 0 + CInt((N / 2)) To pocet - CInt((N / 2)) Step 1
+                                ' Each day gets the minimum of the rows from N/2 before it to N/2
+                                ' after it. pocet counts the grid's new row, so the last window
+                                ' ends at the last day.
+                                For start = 0 + CInt((N / 2)) To pocet - 1 - CInt((N / 2)) Step 1
 
                                     list = New List(Of Decimal)
 
