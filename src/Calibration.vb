@@ -135,6 +135,9 @@ Public Class Calibration
     ''' </summary>
     Private Sub ListBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox2.SelectedIndexChanged
         TabControl2.Visible = True
+        ' Mono does not move an anchored control while it is hidden, so the page is put back at the
+        ' bottom of its panel, where its anchor keeps it on Windows.
+        TabControl2.Top = TabControl2.Parent.ClientSize.Height - TabControl2.Height - 3
         Select Case ListBox2.SelectedItem
             Case "Local minimum method" : TabControl2.SelectedIndex = 0
             Case "Fixed interval method" : TabControl2.SelectedIndex = 1
@@ -311,7 +314,7 @@ Public Class Calibration
                 With DataGridView1
                     Dim k As Decimal = CDec(TextBox2.Text)
                     If k < 0 Or k = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -339,7 +342,7 @@ Public Class Calibration
                     Dim k As Decimal = CDec(TextBox13.Text)
                     Dim c As Decimal = CDec(TextBox12.Text)
                     If k < 0 Or k = 0 Or c < 0 Or c = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -366,7 +369,7 @@ Public Class Calibration
                     Dim c As Decimal = CDec(TextBox15.Text)
                     Dim alfa As Decimal = CDec(TextBox6.Text)
                     If k < 0 Or k = 0 Or c < 0 Or c = 0 Or alfa < 0 Or alfa = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -392,7 +395,7 @@ Public Class Calibration
                 With DataGridView1
                     Dim k As Decimal = CDec(TextBox7.Text)
                     If k < 0 Or k = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -424,7 +427,7 @@ Public Class Calibration
                 With DataGridView1
                     Dim k As Decimal = CDec(TextBox8.Text)
                     If k < 0 Or k = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -454,7 +457,7 @@ Public Class Calibration
                     ' below.
                     Dim x As Decimal = CDec(CDbl(TextBox18.Text) - 1)
                     If c < 0 Or c = 0 Or k < 0 Or k = 0 Or whd < 0 Or whd = 0 Or x < 0 Or x = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -496,7 +499,7 @@ Public Class Calibration
                     Dim k As Decimal = CDec(TextBox20.Text)
                     Dim whd As Decimal = CDec(TextBox9.Text)
                     If k < 0 Or k = 0 Or whd < 0 Or whd = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If
@@ -587,7 +590,7 @@ Public Class Calibration
                 With DataGridView1
                     Dim k As Decimal = CDec(TextBox10.Text)
                     If k < 0 Or k = 0 Then
-                        Cursor = Cursors.Default
+                        Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
                     End If

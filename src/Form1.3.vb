@@ -139,7 +139,7 @@ Partial Public Class Form1
                     A = CDec(PropertyGridEx1.Item(7).Value)
                     ' A must be positive. The cursor is reset before the message because the sub
                     ' exits right away.
-                    If A < 0 Or A = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If A < 0 Or A = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     Mi = .Rows(0).Cells(1).Value
                     ' The first day takes the previous baseflow as 0. With A = 0.925 and Q0 = 100,
                     ' b0 = 0.075/1.075 * 100 ≈ 6.98.
@@ -159,7 +159,7 @@ Partial Public Class Form1
                 With DataGridView1
                     a2 = CDec(PropertyGridEx1.Item(8).Value)
                     a1 = CDec(PropertyGridEx1.Item(9).Value)
-                    If a2 < 0 Or a2 = 0 Or a1 < 0 Or a1 = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If a2 < 0 Or a2 = 0 Or a1 < 0 Or a1 = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     Mi = .Rows(0).Cells(1).Value
                     ' As in the one-parameter case, the first day uses a previous baseflow of 0.
                     .Rows(0).Cells(2).Value = ((a2 / (1 + a1)) * 0 + (a1 / (1 + a1)) * Mi)
@@ -179,7 +179,7 @@ Partial Public Class Form1
                     Cm = CDec(PropertyGridEx1.Item(10).Value)
                     KO = CDec(PropertyGridEx1.Item(11).Value)
                     Tau = CDec(PropertyGridEx1.Item(12).Value)
-                    If Cm < 0 Or Cm = 0 Or KO < 0 Or KO = 0 Or Tau < 0 Or Tau = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If Cm < 0 Or Cm = 0 Or KO < 0 Or KO = 0 Or Tau < 0 Or Tau = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     MiMm = .Rows(0).Cells(1).Value
                     ' The first day uses 0 for both the previous baseflow and the previous total
                     ' flow.
@@ -200,7 +200,7 @@ Partial Public Class Form1
                 With DataGridView1
 
                     Casec = PropertyGridEx1.Item(13).Value
-                    If Casec < 0 Or Casec = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If Casec < 0 Or Casec = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     QCasec = .Rows(0).Cells(1).Value
                     ' Column 3 holds quickflow here for a while and is overwritten by BFI later.
                     ' With Casec = 0.925, f0 = 0.9625 * Q0.
@@ -226,7 +226,7 @@ Partial Public Class Form1
             Case "RDF - Champman Algorithm"
                 With DataGridView1
                     Casec = PropertyGridEx1.Item(14).Value
-                    If Casec < 0 Or Casec = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If Casec < 0 Or Casec = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     QCasec = .Rows(0).Cells(1).Value
                     ' Column 3 again holds quickflow: f = (3c-1)/(3-c)*f_prev + 2/(3-c)*(Q -
                     ' c*Q_prev), with the previous values taken as 0 on day one.
@@ -263,7 +263,7 @@ Partial Public Class Form1
                     ' Ndel is the entered lag minus one. A lag of 5 gives Ndel = 4, so row i reads
                     ' row i-5.
                     Ndel = PropertyGridEx1.Item(18).Value - 1
-                    If Du < 0 Or Du = 0 Or Qo < 0 Or Qo = 0 Or Bq < 0 Or Bq = 0 Or Ndel < 0 Or Ndel = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If Du < 0 Or Du = 0 Or Qo < 0 Or Qo = 0 Or Bq < 0 Or Bq = 0 Or Ndel < 0 Or Ndel = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     Qif = 0
                     zeroQb = 0
                     zeroQ = 0
@@ -302,7 +302,7 @@ Partial Public Class Form1
                 With DataGridView1
                     BFImax = CDec(PropertyGridEx1.Item(19).Value)
                     a_param = CDec(PropertyGridEx1.Item(20).Value)
-                    If BFImax < 0 Or BFImax = 0 Or a_param < 0 Or a_param = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If BFImax < 0 Or BFImax = 0 Or a_param < 0 Or a_param = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     mux = .Rows(0).Cells(1).Value
                     Muxb = 0
                     ' With a previous baseflow of 0, b0 = (1-BFImax)*a*Q0/(1-BFImax*a). For BFImax
@@ -358,7 +358,7 @@ Partial Public Class Form1
             Case "RDF - EWMA"
                 With DataGridView1
                     N2 = PropertyGridEx1.Item(21).Value
-                    If N2 < 0 Or N2 = 0 Then Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    If N2 < 0 Or N2 = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
 
                     Mo = 0
                     Mn = .Rows(0).Cells(1).Value

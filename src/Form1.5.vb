@@ -329,11 +329,12 @@ Partial Public Class Form1
                             With Me.DataGridView1
                                 alfa = CDec(Me.PropertyGridEx1.Item(7).Value)
                                 ' A zero or negative coefficient ends the whole batch here. Files
-                                ' already written for earlier rows remain.
+                                ' already written for earlier rows remain, and the controls are
+                                ' enabled again after the file loop.
                                 If alfa < 0 Or alfa = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 X3 = CDec(.Rows(0).Cells(1).Value)
 
@@ -366,7 +367,7 @@ Partial Public Class Form1
                                 If alfa < 0 Or alfa = 0 Or beta < 0 Or beta = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 pomoc = CDec(.Rows(0).Cells(1).Value)
 
@@ -399,7 +400,7 @@ Partial Public Class Form1
                                 If alfa < 0 Or alfa = 0 Or beta < 0 Or beta = 0 Or cosec < 0 Or cosec = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
 
                                 X3 = CDec(.Rows(0).Cells(1).Value)
@@ -429,7 +430,7 @@ Partial Public Class Form1
                                 If alfa < 0 Or alfa = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 X3 = CDec(.Rows(0).Cells(1).Value)
 
@@ -464,7 +465,7 @@ Partial Public Class Form1
                                 If alfa < 0 Or alfa = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 X3 = CDec(.Rows(0).Cells(1).Value)
 
@@ -502,7 +503,7 @@ Partial Public Class Form1
                                 ' seeds rows 0 to 2.
                                 delta = CDec(Me.PropertyGridEx1.Item(18).Value - 1)
                                 If ymin < 0 Or ymin = 0 Or fun < 0 Or fun = 0 Or yn < 0 Or yn = 0 Or delta < 0 Or delta = 0 Then
-                                    Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                                    Me.Cursor = Cursors.Default : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit For
                                 End If
 
                                 X1 = 0
@@ -552,7 +553,7 @@ Partial Public Class Form1
                                 If alfa < 0 Or alfa = 0 Or beta < 0 Or beta = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 X3 = CDec(.Rows(0).Cells(1).Value)
                                 X1 = 0
@@ -636,7 +637,7 @@ Partial Public Class Form1
                                 If C1 < 0 Or C1 = 0 Then
                                     Me.Cursor = Cursors.Default
                                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
-                                    Exit Sub
+                                    Exit For
                                 End If
                                 Xt = CDec(.Rows(0).Cells(1).Value)
                                 pomocna = 0

@@ -58,13 +58,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Private oBorderlineDashStyle As ChartDashStyle
 
         Public Sub New()
+            Series = New SeriesCollection(Me)
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.ResizeRedraw, True)
             BackColor = Color.White
         End Sub
 
         <Browsable(False)> Public ReadOnly Property ChartAreas() As New Collection(Of ChartArea)
         <Browsable(False)> Public ReadOnly Property Legends() As New Collection(Of Legend)
-        <Browsable(False)> Public ReadOnly Property Series() As New SeriesCollection
+        <Browsable(False)> Public ReadOnly Property Series() As SeriesCollection
 
         Public Property BorderlineColor() As Color
             Get
@@ -199,8 +200,23 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
     End Class
 
+    ''' <summary>
+    ''' The chart's series; a change to their points redraws the chart.
+    ''' </summary>
     Public Class SeriesCollection
         Inherits Collection(Of Series)
+
+        Private ReadOnly oChart As Chart
+
+        Friend Sub New(ByVal Chart As Chart)
+            oChart = Chart
+        End Sub
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Series)
+            MyBase.InsertItem(index, item)
+            item.Points.Chart = oChart
+            oChart.Invalidate()
+        End Sub
     End Class
 
     Public Class ChartArea
@@ -266,6 +282,18 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
+
+        Friend Chart As Chart
+
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As DataPoint)
+            MyBase.InsertItem(index, item)
+            If Chart IsNot Nothing Then Chart.Invalidate()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            If Chart IsNot Nothing Then Chart.Invalidate()
+        End Sub
 
         ''' <summary>
         ''' Adds a point; the X value is kept as the point's label, the Y value as a number.

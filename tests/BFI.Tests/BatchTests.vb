@@ -182,4 +182,17 @@ Public Class BatchTests
                    Assert.False(File.Exists(Path.Combine(output, "2_out.txt")))
                End Sub)
     End Sub
+
+    <Fact> Sub ZeroCoefficientEndsTheBatchAndFreesTheWindow()
+        Dim output As String = Path.Combine(Ui.Folder, "zero-out")
+        Ui.Run(Sub(f)
+                   Ui.Edit(f.PropertyGridEx2, "Filter", "RDF - EWMA")
+                   Fill(f, output, "0")
+                   Ui.Answer("Yes", "OK")
+                   f.Button1.PerformClick()
+                   Assert.Equal({"Can you really start calculations?", "Incorect value!"}, Ui.Messages.ToArray())
+                   Assert.True(f.Button1.Enabled And f.MenuStrip1.Enabled And f.DataGridView2.Enabled)
+                   Assert.False(File.Exists(Path.Combine(output, "1_out.txt")))
+               End Sub)
+    End Sub
 End Class

@@ -91,6 +91,7 @@ Public Class CalibrationTests
                    c.Button7.PerformClick()
                    Assert.Equal({"Incorect value!"}, Ui.Messages.ToArray())
                    Assert.Equal(0, c.Chart2.Series(0).Points.Count)
+                   Assert.Equal("Parameters Calibration", c.Text)
                End Sub)
     End Sub
 

@@ -150,6 +150,7 @@ Public Class MainWindowTests
                    f.RunToolStripMenuItem.PerformClick()
                    Assert.Equal({"Incorect value!"}, Ui.Messages.ToArray())
                    Assert.Equal("", f.DataGridView1.Rows(5).Cells(2).Value)
+                   Assert.Equal("BFI+ 3.0 - zero", f.Text)
                End Sub)
     End Sub
 
