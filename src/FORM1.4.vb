@@ -606,6 +606,9 @@ Partial Public Class Form1
         Dim colx As Integer
         colx = e.ColumnIndex
         Dim temp As String
+        ' The double-click may have put the cell in edit mode; ending it first keeps its old text
+        ' from being written back over the file or folder picked below.
+        DataGridView2.EndEdit()
 
         If colx = 0 Then
 

@@ -73,10 +73,14 @@ Public Class BatchTests
                    Act(f, "N")
                    Assert.Equal(7D, f.DataGridView2.Rows(1).Cells(3).Value)
 
-                   ' A double-click on a row's input file picks another one for that row alone.
+                   ' A double-click on a row's input file, which leaves the cell in edit mode, picks
+                   ' another one for that row alone.
                    Dim doubleClick As MethodInfo = GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+                   f.DataGridView2.CurrentCell = f.DataGridView2.Rows(1).Cells(0)
+                   f.DataGridView2.BeginEdit(False)
                    Ui.Answer(a & ":Open")
                    doubleClick.Invoke(f.DataGridView2, {New DataGridViewCellEventArgs(0, 1)})
+                   f.DataGridView2.EndEdit()
                    Assert.Equal(a, f.DataGridView2.Rows(1).Cells(0).Value)
                    Assert.Equal("Out_table-a.txt", f.DataGridView2.Rows(1).Cells(2).Value)
                    Assert.Equal("1_res.txt", f.DataGridView2.Rows(0).Cells(2).Value)
