@@ -127,11 +127,7 @@ Public Module Ui
     ''' Types a value into the entry shown under that name in a property grid, as a user edits it.
     ''' </summary>
     Public Sub Edit(ByVal grid As PropertyGrid, ByVal label As String, ByVal value As String)
-        Dim root As GridItem = grid.SelectedGridItem
-        While root.Parent IsNot Nothing
-            root = root.Parent
-        End While
-        Dim entry As GridItem = Entries(root).First(Function(g) g.Label = label)
+        Dim entry As GridItem = Entries(grid).First(Function(g) g.Label = label)
         Dim args() As Object = {value, Nothing}
         entry.GetType().GetMethod("SetValue").Invoke(entry, args)
         Application.DoEvents()
@@ -141,15 +137,22 @@ Public Module Ui
     ''' The names of the entries a property grid shows.
     ''' </summary>
     Public Function Shown(ByVal grid As PropertyGrid) As List(Of String)
+        Return Entries(grid).Where(Function(g) g.GridItemType = GridItemType.Property).Select(Function(g) g.Label).ToList()
+    End Function
+
+    ''' <summary>
+    ''' Every item a property grid shows, categories and entries, from its root down.
+    ''' </summary>
+    Private Function Entries(ByVal grid As PropertyGrid) As IEnumerable(Of GridItem)
         Dim root As GridItem = grid.SelectedGridItem
         While root.Parent IsNot Nothing
             root = root.Parent
         End While
-        Return Entries(root).Where(Function(g) g.GridItemType = GridItemType.Property).Select(Function(g) g.Label).ToList()
+        Return Below(root)
     End Function
 
-    Private Function Entries(ByVal item As GridItem) As IEnumerable(Of GridItem)
-        Return item.GridItems.Cast(Of GridItem).SelectMany(Function(g) {g}.Concat(Entries(g)))
+    Private Function Below(ByVal item As GridItem) As IEnumerable(Of GridItem)
+        Return item.GridItems.Cast(Of GridItem).SelectMany(Function(g) {g}.Concat(Below(g)))
     End Function
 
     ''' <summary>
