@@ -1,9 +1,10 @@
 Public Class About
 
     Private Sub About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The main window's own caption names the program; the version is the assembly's.
-        Me.Text = "About " & Form1.Text
-        Label1.Text = Form1.Text
+        ' The main window's caption before " - " names the program (an open file's name follows it);
+        ' the version is the assembly's.
+        Me.Text = "About " & Split(Form1.Text, " - ")(0)
+        Label1.Text = Split(Form1.Text, " - ")(0)
         Label2.Text = "Version " & My.Application.Info.Version.ToString
     End Sub
 End Class

@@ -64,7 +64,7 @@ Public Class Calibration
         TabControl1.SelectedIndex = 0
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click, Button1.Click
         Close()
     End Sub
 

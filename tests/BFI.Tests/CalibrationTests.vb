@@ -109,6 +109,10 @@ Public Class CalibrationTests
                    c.Button2.PerformClick()
                    c.Button10.PerformClick()
                    Assert.False(c.Visible)
+                   f.ToolStripButton11.PerformClick()
+                   c = BFI.My.MyProject.Forms.Calibration
+                   c.Button1.PerformClick()
+                   Assert.False(c.Visible)
 
                    Ui.Edit(f.PropertyGridEx1, "Filter", "RDF - One-Parameter Algorithm")
                    f.RunToolStripMenuItem.PerformClick()

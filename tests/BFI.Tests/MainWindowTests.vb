@@ -219,7 +219,7 @@ Public Class MainWindowTests
         Dim bin As String = Path.Combine(Ui.Folder, "viewer")
         Directory.CreateDirectory(bin)
         Dim opened As String = Path.Combine(bin, "opened")
-        IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & opened & vbLf)
+        IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & opened & ".part && mv " & opened & ".part " & opened & vbLf)
         Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Ui.Run(Sub(f) f.ToolStripButton1.PerformClick())
@@ -234,6 +234,8 @@ Public Class MainWindowTests
 
     <Fact> Sub WindowMenuSwitchesViewsAndAboutNamesTheVersion()
         Ui.Run(Sub(f)
+                   Open(f, Ui.InputFile("flow.txt", #1/1/2001#, 12.5D, 11.8D))
+                   Assert.Equal("BFI+ 3.0 - flow", f.Text)
                    f.ToolStripButton3.PerformClick()
                    Assert.Equal(2, f.TabControl1.SelectedIndex)
                    Assert.True(f.CalculationManagerToolStripMenuItem.Checked)
@@ -244,11 +246,11 @@ Public Class MainWindowTests
                    Assert.Equal(0, f.TabControl1.SelectedIndex)
                    Dim about As String = ""
                    Ui.Answer(New Action(Of Form)(Sub(d)
-                                                     about = d.Text & "|" & Ui.Find(Of Label)(d, Function(l) l.Text.StartsWith("Version")).Text
+                                                     about = d.Text & "|" & Ui.Find(Of Label)(d, Function(l) l.Name = "Label1").Text & "|" & Ui.Find(Of Label)(d, Function(l) l.Text.StartsWith("Version")).Text
                                                      d.Close()
                                                  End Sub))
                    f.AboutAMn10ToolStripMenuItem.PerformClick()
-                   Assert.Equal("About BFI+ 3.0|Version " & GetType(BFI.Form1).Assembly.GetName().Version.ToString, about)
+                   Assert.Equal("About BFI+ 3.0|BFI+ 3.0|Version " & GetType(BFI.Form1).Assembly.GetName().Version.ToString, about)
                End Sub)
     End Sub
 End Class
