@@ -117,6 +117,7 @@ Public Class BatchTests
         Dim output As String = Path.Combine(Ui.Folder, "batch-out")
         Dim read = Function(name As String) File.ReadAllLines(Path.Combine(output, name))
         Ui.Run(Sub(f)
+                   Dim caption As String = f.Text
                    Fill(f, output, "5", "0.9")
                    Ui.Answer("Yes")
                    f.Button1.PerformClick()
@@ -126,7 +127,7 @@ Public Class BatchTests
                    Assert.Equal(MainWindowTests.Minima.Length + 2, read("2_out.txt").Length)
                    Assert.Equal(1, f.DataGridView1.Rows.Count)
                    Assert.Equal(22, f.PropertyGridEx1.Item.Count)
-                   Assert.Equal("BFI+ 3.0", f.Text)
+                   Assert.Equal(caption, f.Text)
 
                    ' The sliding interval takes the minimum of the 5 days around each day; the
                    ' first and last two days have no window, and rounding turns them to 0.

@@ -34,6 +34,7 @@ Public Class MainWindowTests
     <Fact> Sub OpenDataFillsGridYearsAndCaptionAndCancelKeepsThem()
         Dim file As String = Ui.InputFile("open.txt", #12/30/2001#, 5, 4, 3, 6)
         Ui.Run(Sub(f)
+                   Dim caption As String = f.Text
                    Ui.Answer(file & ":Open")
                    f.ToolStripButton4.PerformClick()
                    Assert.Equal(5, f.DataGridView1.Rows.Count)
@@ -41,25 +42,26 @@ Public Class MainWindowTests
                    Assert.Equal("3", f.DataGridView1.Rows(2).Cells(1).Value)
                    Assert.Equal({2001, 2002}, f.ToolStripComboBox1.Items.Cast(Of Integer).ToArray())
                    Assert.Equal("2001", f.ToolStripComboBox1.Text)
-                   Assert.Equal("BFI+ 3.0 - open", f.Text)
+                   Assert.Equal(caption & " - open", f.Text)
 
                    Ui.Answer("Cancel")
                    f.OpenDataToolStripMenuItem.PerformClick()
                    Assert.Equal(5, f.DataGridView1.Rows.Count)
-                   Assert.Equal("BFI+ 3.0 - open", f.Text)
+                   Assert.Equal(caption & " - open", f.Text)
                End Sub)
     End Sub
 
     <Fact> Sub CloseDataEmptiesGridChartAndYears()
         Dim file As String = Ui.InputFile("close.txt", #1/1/2001#, Ui.Flow(20))
         Ui.Run(Sub(f)
+                   Dim caption As String = f.Text
                    Open(f, file)
                    f.RunToolStripMenuItem.PerformClick()
                    f.ToolStripButton6.PerformClick()
                    Assert.Equal(1, f.DataGridView1.Rows.Count)
                    Assert.Equal(0, f.Chart1.Series(0).Points.Count)
                    Assert.Equal(0, f.ToolStripComboBox1.Items.Count)
-                   Assert.Equal("BFI+ 3.0", f.Text)
+                   Assert.Equal(caption, f.Text)
                End Sub)
     End Sub
 
@@ -144,13 +146,14 @@ Public Class MainWindowTests
     <Fact> Sub ZeroParameterStopsRecursiveFilterWithItsMessage()
         Dim file As String = Ui.InputFile("zero.txt", #1/1/2001#, Ui.Flow(20))
         Ui.Run(Sub(f)
+                   Dim caption As String = f.Text
                    Open(f, file)
                    Ui.Edit(f.PropertyGridEx1, "Filter", "RDF - One-Parameter Algorithm")
                    Ui.Answer("OK")
                    f.RunToolStripMenuItem.PerformClick()
                    Assert.Equal({"Incorect value!"}, Ui.Messages.ToArray())
                    Assert.Equal("", f.DataGridView1.Rows(5).Cells(2).Value)
-                   Assert.Equal("BFI+ 3.0 - zero", f.Text)
+                   Assert.Equal(caption & " - zero", f.Text)
                End Sub)
     End Sub
 
@@ -234,8 +237,9 @@ Public Class MainWindowTests
 
     <Fact> Sub WindowMenuSwitchesViewsAndAboutNamesTheVersion()
         Ui.Run(Sub(f)
+                   Dim caption As String = f.Text
                    Open(f, Ui.InputFile("flow.txt", #1/1/2001#, 12.5D, 11.8D))
-                   Assert.Equal("BFI+ 3.0 - flow", f.Text)
+                   Assert.Equal(caption & " - flow", f.Text)
                    f.ToolStripButton3.PerformClick()
                    Assert.Equal(2, f.TabControl1.SelectedIndex)
                    Assert.True(f.CalculationManagerToolStripMenuItem.Checked)
@@ -250,7 +254,7 @@ Public Class MainWindowTests
                                                      d.Close()
                                                  End Sub))
                    f.AboutAMn10ToolStripMenuItem.PerformClick()
-                   Assert.Equal("About BFI+ 3.0|BFI+ 3.0|Version " & GetType(BFI.Form1).Assembly.GetName().Version.ToString, about)
+                   Assert.Equal("About " & caption & "|" & caption & "|Version " & GetType(BFI.Form1).Assembly.GetName().Version.ToString, about)
                End Sub)
     End Sub
 End Class
