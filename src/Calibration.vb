@@ -180,6 +180,11 @@ Public Class Calibration
             Case "Local minimum method"
 
                 Dim timecount As Integer = TextBox1.Text
+                If timecount < 0 Or timecount = 0 Then
+                    Cursor = Cursors.Default : Me.Text = tx
+                    MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
+                    Exit Sub
+                End If
                 Dim MaxInterv As Integer = CInt(CCount / timecount)
                 Dim QminLow As Integer
                 Dim NoCount As Integer
@@ -214,8 +219,8 @@ Public Class Calibration
 
                 'filtr 1
                 Dim ss As Decimal = CDec(TextBox3.Text)
-                ' The first marked minimum is kept only when it is below f times the second. With
-                ' f = 0.9, 2.0 is kept against a next minimum of 2.5, since 2.0 < 2.25.
+                ' The first marked minimum is kept only when f times it is below the second. With
+                ' f = 0.9, 2.0 is kept against a next minimum of 2.1, since 1.8 < 2.1.
                 With DataGridView1
                     Dim rr As Integer
                     For rr = 0 To (.Rows.Count - 1) 'proveri prvi
@@ -230,7 +235,7 @@ Public Class Calibration
                             Exit For
                         End If
                     Next
-                    If .Rows.Item(s).Cells(2).Value < (.Rows.Item(QminHigh).Cells(2).Value * ss) Then
+                    If (.Rows.Item(s).Cells(2).Value * ss) < .Rows.Item(QminHigh).Cells(2).Value Then
                         .Rows.Item(s).Cells(3).Value = .Rows.Item(s).Cells(2).Value
                     End If
                 End With
@@ -441,9 +446,9 @@ Public Class Calibration
                         .Rows.Item(counter).Cells(3).Value = ((((3 * k) - 1) / (3 - k)) * Br) + ((2 / (3 - k)) * (Qn - (k * Qn1)))
                     Next
                     For counter = 0 To (CCount - 1)
-                        ' Where quickflow exceeds discharge the whole discharge is taken as
-                        ' baseflow; otherwise baseflow is discharge minus quickflow.
-                        If .Rows.Item(counter).Cells(3).Value * 1 > (.Rows.Item(counter).Cells(1).Value * 1) Then .Rows.Item(counter).Cells(2).Value = .Rows.Item(counter).Cells(1).Value Else .Rows.Item(counter).Cells(2).Value = .Rows.Item(counter).Cells(1).Value - .Rows.Item(counter).Cells(3).Value
+                        ' Where quickflow exceeds discharge or is negative the whole discharge is
+                        ' taken as baseflow; otherwise baseflow is discharge minus quickflow.
+                        If .Rows.Item(counter).Cells(3).Value * 1 > (.Rows.Item(counter).Cells(1).Value * 1) Or .Rows.Item(counter).Cells(3).Value * 1 < 0 Then .Rows.Item(counter).Cells(2).Value = .Rows.Item(counter).Cells(1).Value Else .Rows.Item(counter).Cells(2).Value = .Rows.Item(counter).Cells(1).Value - .Rows.Item(counter).Cells(3).Value
                     Next
                 End With
 
@@ -524,16 +529,22 @@ Public Class Calibration
 
                 With DataGridView1
                     Dim Vreme As Integer = CInt(TextBox4.Text)
+                    If Vreme < 0 Or Vreme = 0 Then
+                        Cursor = Cursors.Default : Me.Text = tx
+                        MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
+                        Exit Sub
+                    End If
                     ' Qmin(0) holds the block minimum; Qmin(1) to Qmin(N) hold the block's
                     ' discharges.
                     Dim Qmin(Vreme) As Decimal
-                    Dim MaxInterv As Integer = CInt(.Rows.Count / Vreme)
+                    Dim MaxInterv As Integer = (.Rows.Count - 2) \ Vreme
 
                     ' Block counter covers rows counter × N to counter × N + N - 1; with N = 5,
                     ' block 2 is rows 10 to 14, and every row of a block gets the block minimum.
+                    ' The last block ends at the last day, which stands in for its missing rows.
                     For counter = 0 To MaxInterv
                         For reading = 1 To Vreme
-                            Qmin(reading) = .Rows.Item(reading - 1 + counter * Vreme).Cells(1).Value
+                            Qmin(reading) = .Rows.Item(Math.Min(reading - 1 + counter * Vreme, .Rows.Count - 2)).Cells(1).Value
                         Next
                         Qmin(0) = Qmin(1)
                         For reading = 2 To Vreme
@@ -542,7 +553,7 @@ Public Class Calibration
                             End If
                         Next
                         For reading = 1 To Vreme
-                            .Rows.Item(reading - 1 + counter * Vreme).Cells(2).Value = Qmin(0)
+                            .Rows.Item(Math.Min(reading - 1 + counter * Vreme, .Rows.Count - 2)).Cells(2).Value = Qmin(0)
                         Next
                     Next
                 End With
@@ -551,37 +562,41 @@ Public Class Calibration
 
                 With DataGridView1
                     Dim Vreme As Integer = CInt(TextBox5.Text)
+                    If Vreme < 0 Or Vreme = 0 Then
+                        Cursor = Cursors.Default : Me.Text = tx
+                        MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
+                        Exit Sub
+                    End If
                     Dim Qmin(Vreme) As Decimal
                     Dim MaxInterv As Integer = CInt(.Rows.Count / Vreme)
                     ' CInt rounds halves to even, so N = 5 gives 2 and N = 7 gives 4.
                     Dim dVreme As Integer = CInt(Vreme / 2)
 
 
-                    For reading = 1 - dVreme To Vreme - dVreme
-                        Qmin(reading) = .Rows.Item(reading - 1 + counter).Cells(1).Value
+                    ' Qmin(1) to Qmin(N) hold the N days from dVreme days before the row on, and
+                    ' Qmin(0) their minimum, which the row gets.
+                    For reading = 1 To Vreme
+                        Qmin(reading) = .Rows.Item(reading - 1 - dVreme + counter).Cells(1).Value
                     Next reading
                     Qmin(0) = Qmin(1)
-                    For reading = 2 - dVreme To Vreme - dVreme
+                    For reading = 2 To Vreme
                         If Qmin(reading) < Qmin(0) Then
                             Qmin(0) = Qmin(reading)
                         End If
                     Next reading
-                    For reading = 1 To Vreme
-                        .Rows.Item(reading - 1 + counter).Cells(2).Value = Qmin(0)
-                    Next reading
-                    For counter = 0 To CCount
-                        For reading = 1 - dVreme To Vreme - dVreme
-                            Qmin(reading) = .Rows.Item(reading + counter).Cells(1).Value
+                    .Rows.Item(counter).Cells(2).Value = Qmin(0)
+                    ' Days whose window would reach past the first or the last day stay empty.
+                    For counter = dVreme To CCount - 1 - Vreme + dVreme
+                        For reading = 1 To Vreme
+                            Qmin(reading) = .Rows.Item(reading - 1 - dVreme + counter).Cells(1).Value
                         Next reading
                         Qmin(0) = Qmin(1)
-                        For reading = 2 - dVreme To Vreme - dVreme
+                        For reading = 2 To Vreme
                             If Qmin(reading) < Qmin(0) Then
                                 Qmin(0) = Qmin(reading)
                             End If
                         Next reading
-                        For reading = 1 To Vreme
-                            .Rows.Item(reading + counter).Cells(2).Value = Qmin(0)
-                        Next reading
+                        .Rows.Item(counter).Cells(2).Value = Qmin(0)
                     Next counter
                 End With
 
@@ -627,7 +642,7 @@ Public Class Calibration
             ' row is left out.
             For counter = 0 To (.Rows.Count - 2)
                 dDate = CDate(.Rows(counter).Cells(0).Value)
-                If (dDate.Year <> "1. 1. 0001") And (.Rows(counter).Cells(0).Value <> "") Then
+                If (dDate.Year <> 1) And (.Rows(counter).Cells(0).Value <> "") Then
                     dVal1 = CDec(.Rows(counter).Cells(1).Value)
                     Chart2.Series(0).Points.AddXY(dDate.ToShortDateString, dVal1)
                     dVal2 = CDec(.Rows(counter).Cells(2).Value)

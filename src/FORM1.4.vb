@@ -470,7 +470,9 @@ Partial Public Class Form1
         On Error Resume Next
 
         Me.Cursor = Cursors.WaitCursor
-        Dim ComboString As String = ComboBox3.Text.ToString
+        ' The item picked, not the box's text: Mono raises this event again when the same action is
+        ' picked twice, while the text is still blank.
+        Dim ComboString As String = ComboBox3.GetItemText(ComboBox3.SelectedItem)
         Dim i, ii As Integer
         Select Case ComboString.ToString
             Case "Import Input Files"
@@ -529,10 +531,10 @@ Partial Public Class Form1
 
             Case Is = "Set Result Files Path"
 
-                FolderBrowserDialog1.ShowDialog()
+                Dim answer As DialogResult = FolderBrowserDialog1.ShowDialog()
 
                 Dim folder As String
-                folder = FolderBrowserDialog1.SelectedPath
+                If answer = DialogResult.OK Then folder = FolderBrowserDialog1.SelectedPath
 
                 If folder <> "" Then
                     ' Stopping at Count - 2 leaves the trailing empty row untouched.
@@ -576,7 +578,7 @@ Partial Public Class Form1
                 Dim three As Decimal
                 three = InputBox("Insert the value for selected coeficient.")
 
-                If Not Convert.ToDouble(three) = "" Or three > 0 Then
+                If three > 0 Then
                     For iii = 0 To DataGridView2.Rows.Count - 1
                         DataGridView2.Rows(iii).Cells(iv).Value = three
                     Next
@@ -615,7 +617,7 @@ Partial Public Class Form1
             OpenFileDialog1.Title = "Import Input File"
             OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt"
             OpenFileDialog1.Multiselect = False
-            OpenFileDialog1.ShowDialog()
+            If OpenFileDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
 
             DataGridView2.Rows(rowx).Cells(0).Value = OpenFileDialog1.FileName
 
@@ -637,7 +639,7 @@ Partial Public Class Form1
             If Not DataGridView2.Rows(rowx).Cells(1).Value = "" Then
                 FolderBrowserDialog1.SelectedPath = DataGridView2.Rows(rowx).Cells(1).Value
             End If
-            FolderBrowserDialog1.ShowDialog()
+            If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
 
             temp = FolderBrowserDialog1.SelectedPath
 

@@ -82,7 +82,7 @@ Partial Public Class Form1
                     Next
                     ' The first minimum has no predecessor, so it is compared with the next
                     ' minimum only.
-                    If .Rows(StartN).Cells(2).Value < .Rows(EndN).Cells(2).Value * Vb Then .Rows(StartN).Cells(3).Value = .Rows(StartN).Cells(2).Value
+                    If .Rows(StartN).Cells(2).Value * Vb < .Rows(EndN).Cells(2).Value Then .Rows(StartN).Cells(3).Value = .Rows(StartN).Cells(2).Value
                 End With
 
                 With DataGridView1
@@ -240,9 +240,9 @@ Partial Public Class Form1
                     Next
 
                     For k = 0 To n - 1
-                        ' Where quickflow exceeds total flow, baseflow is set to total flow.
-                        ' Otherwise it is flow minus quickflow.
-                        If .Rows(k).Cells(3).Value * 1 > .Rows(k).Cells(1).Value * 1 Then
+                        ' Where quickflow exceeds total flow or is negative, baseflow is set to total
+                        ' flow. Otherwise it is flow minus quickflow.
+                        If .Rows(k).Cells(3).Value * 1 > .Rows(k).Cells(1).Value * 1 Or .Rows(k).Cells(3).Value * 1 < 0 Then
                             .Rows(k).Cells(2).Value = .Rows(k).Cells(1).Value
                         Else
                             .Rows(k).Cells(2).Value = .Rows(k).Cells(1).Value - .Rows(k).Cells(3).Value
@@ -305,8 +305,8 @@ Partial Public Class Form1
                     If BFImax < 0 Or BFImax = 0 Or a_param < 0 Or a_param = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     mux = .Rows(0).Cells(1).Value
                     Muxb = 0
-                    ' With a previous baseflow of 0, b0 = (1-BFImax)*a*Q0/(1-BFImax*a). For BFImax
-                    ' = 0.8 and a = 0.98, b0 ≈ 0.907 * Q0.
+                    ' BFImax holds the Alpha entry and a_param the BFI(max) entry, so this is Eckhardt's
+                    ' filter: Alpha 0.98 and BFI(max) 0.8 give b0 = 0.02*0.8*Q0/0.216 ≈ 0.074 * Q0.
                     .Rows(0).Cells(2).Value = (((1 - a_param) * BFImax * Muxb) + ((1 - BFImax) * a_param * mux)) / (1 - (BFImax * a_param))
                     For i = 1 To n
                         mux = .Rows(i).Cells(1).Value
@@ -323,18 +323,19 @@ Partial Public Class Form1
                     ' MinL(1..N1) holds one block's flows and MinL(0) holds their minimum.
                     Dim MinL(0 To N1) As Decimal
                     ' Every row of a block of N1 rows gets the block minimum. With N1 = 5, rows
-                    ' 0-4 share one value and rows 5-9 the next.
-                    Q2 = .Rows.Count / N1
+                    ' 0-4 share one value and rows 5-9 the next. The last block ends at the last day,
+                    ' which stands in for its missing rows.
+                    Q2 = (.Rows.Count - 2) \ N1
                     For Q = 0 To Q2
                         For i = 1 To N1
-                            MinL(i) = .Rows(i - 1 + Q * N1).Cells(1).Value
+                            MinL(i) = .Rows(Math.Min(i - 1 + Q * N1, .Rows.Count - 2)).Cells(1).Value
                         Next
                         MinL(0) = MinL(1)
                         For i = 2 To N1
                             If MinL(i) < MinL(0) Then MinL(0) = MinL(i)
                         Next
                         For i = 1 To N1
-                            .Rows(i - 1 + Q * N1).Cells(2).Value = MinL(0)
+                            .Rows(Math.Min(i - 1 + Q * N1, .Rows.Count - 2)).Cells(2).Value = MinL(0)
                         Next
                     Next
                 End With
@@ -343,9 +344,9 @@ Partial Public Class Form1
                     Q2 = PropertyGridEx1.Item(6).Value
                     ' Assigning Q2/2 to an Integer rounds half to even. The window runs from i-Q+1
                     ' to i+Q-1, so Q2 = 5 gives Q = 2 and a 3-row window, and Q2 = 6 gives a 5-row
-                    ' window.
+                    ' window. The last window ends at the last day.
                     Q = Q2 / 2
-                    For i = 0 + Q To .Rows.Count - Q
+                    For i = 0 + Q To .Rows.Count - 1 - Q
                         MinList = New List(Of Decimal)
                         For l1 = (i - Q) + 1 To (i + Q) - 1
                             MinList.Add(.Rows(l1).Cells(1).Value)

@@ -237,7 +237,7 @@ Partial Public Class Form1
 
                                 ' The first minimum has no earlier neighbour, so it is tested only
                                 ' against the next one.
-                                If .Rows(N_hodnota1).Cells(2).Value < (.Rows(p).Cells(2).Value * f) Then
+                                If (.Rows(N_hodnota1).Cells(2).Value * f) < .Rows(p).Cells(2).Value Then
                                     .Rows(N_hodnota1).Cells(3).Value = .Rows(N_hodnota1).Cells(2).Value
                                 End If
 
@@ -481,10 +481,9 @@ Partial Public Class Form1
                                 Next
 
                                 For i = 0 To pocet - 1
-                                    ' When the term exceeds flow, baseflow is set to flow. A
-                                    ' negative term makes baseflow larger than flow, and only the
-                                    ' trim step caps that.
-                                    If (.Rows(i).Cells(3).Value * 1) > (.Rows(i).Cells(1).Value * 1) Then
+                                    ' When the term exceeds flow or is negative, baseflow is set to
+                                    ' flow.
+                                    If (.Rows(i).Cells(3).Value * 1) > (.Rows(i).Cells(1).Value * 1) Or (.Rows(i).Cells(3).Value * 1) < 0 Then
                                         .Rows(i).Cells(2).Value = .Rows(i).Cells(1).Value
                                     Else
                                         .Rows(i).Cells(2).Value = .Rows(i).Cells(1).Value - .Rows(i).Cells(3).Value
@@ -580,13 +579,13 @@ Partial Public Class Form1
                             With Me.DataGridView1
                                 N = CInt(Me.PropertyGridEx1.Item(5).Value)
                                 Dim values(N) As Decimal
-                                ' Reused here as the number of N-row blocks. CInt rounds to the
-                                ' nearest integer.
-                                pocet = CInt(DataGridView1.Rows.Count / N)
+                                ' Reused here as the index of the last N-row block. That block
+                                ' ends at the last day, which stands in for its missing rows.
+                                pocet = (DataGridView1.Rows.Count - 2) \ N
 
                                 For k = 0 To pocet
                                     For den = 1 To N
-                                        values(den) = DataGridView1.Rows(den - 1 + (k * N)).Cells(1).Value
+                                        values(den) = DataGridView1.Rows(Math.Min(den - 1 + (k * N), DataGridView1.Rows.Count - 2)).Cells(1).Value
                                     Next den
 
                                     ' values(0) holds the running minimum of the block, and
@@ -599,7 +598,7 @@ Partial Public Class Form1
                                         End If
                                     Next den
                                     For den = 1 To N
-                                        DataGridView1.Rows(den - 1 + (k * N)).Cells(2).Value = values(0)
+                                        DataGridView1.Rows(Math.Min(den - 1 + (k * N), DataGridView1.Rows.Count - 2)).Cells(2).Value = values(0)
                                     Next den
 
                                 Next k
@@ -625,7 +624,7 @@ Partial Public Class Form1
                                     Next
 
                                     list.Sort()
-                                    .Rows(den + start).Cells(2).Value = list(0) 'nasla se spravna hodnota 
+                                    .Rows(start).Cells(2).Value = list(0) 'nasla se spravna hodnota 
 
                                 Next
                             End With
@@ -677,8 +676,8 @@ Partial Public Class Form1
                     With Me.DataGridView1
 
                         ' Branches that already cap at flow are unaffected. This step matters for
-                        ' the local minimum interpolation and the Champman branch, which do not
-                        ' cap. Only non-empty baseflow cells are compared.
+                        ' the local minimum interpolation, which does not cap. Only non-empty
+                        ' baseflow cells are compared.
                         If Me.PropertyGridEx2.Item(1).Value = True Then
                             For j = 0 To .Rows.Count - 2
 

@@ -85,7 +85,7 @@ Partial Public Class Form1
             Kontrola = False
             Me.Cursor = Cursors.Default
             Exit Sub
-        ElseIf DataGridView2.Rows.Count < 1 Then
+        ElseIf DataGridView2.Rows.Count < 2 Then
             MsgBox("Computing Error: No input data for processing.", MsgBoxStyle.Critical)
             Kontrola = False
             Me.Cursor = Cursors.Default

@@ -72,6 +72,16 @@ Public Class BatchTests
                    Ui.Answer("7:OK")
                    Act(f, "N")
                    Assert.Equal(7D, f.DataGridView2.Rows(1).Cells(3).Value)
+                   ' A cancelled or negative value leaves the column as it was.
+                   Ui.Answer("Cancel")
+                   Act(f, "f")
+                   Ui.Answer("-1:OK")
+                   Act(f, "N")
+                   Assert.Equal({7D, Nothing}, {f.DataGridView2.Rows(1).Cells(3).Value, f.DataGridView2.Rows(1).Cells(4).Value})
+                   ' Mono raises the event again, with the box blank, when the same action is picked twice.
+                   Ui.Answer("8:OK")
+                   GetType(ComboBox).GetMethod("OnSelectedIndexChanged", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.ComboBox3, {EventArgs.Empty})
+                   Assert.Equal({b, 8D}, {f.DataGridView2.Rows(1).Cells(0).Value, f.DataGridView2.Rows(1).Cells(3).Value})
 
                    ' A double-click on a row's input file, which leaves the cell in edit mode, picks
                    ' another one for that row alone.
@@ -84,6 +94,10 @@ Public Class BatchTests
                    Assert.Equal(a, f.DataGridView2.Rows(1).Cells(0).Value)
                    Assert.Equal("Out_table-a.txt", f.DataGridView2.Rows(1).Cells(2).Value)
                    Assert.Equal("1_res.txt", f.DataGridView2.Rows(0).Cells(2).Value)
+                   ' Cancelling the pick leaves the row as it was.
+                   Ui.Answer("Cancel")
+                   doubleClick.Invoke(f.DataGridView2, {New DataGridViewCellEventArgs(0, 0)})
+                   Assert.Equal({a, output & "\", "1_res.txt"}, Enumerable.Range(0, 3).Select(Function(c) f.DataGridView2.Rows(0).Cells(c).Value))
 
                    ' One on a row's output path picks another folder for that row alone.
                    Ui.Answer(New Action(Of Form)(Sub(d)
@@ -91,6 +105,11 @@ Public Class BatchTests
                                                      Ui.Find(Of Button)(d, Function(o) o.Text = "OK").PerformClick()
                                                  End Sub))
                    doubleClick.Invoke(f.DataGridView2, {New DataGridViewCellEventArgs(1, 0)})
+                   Assert.Equal(Ui.Folder & "\", f.DataGridView2.Rows(0).Cells(1).Value)
+                   Assert.Equal(Ui.Folder & Path.DirectorySeparatorChar, f.DataGridView2.Rows(1).Cells(1).Value)
+                   ' Cancelling the folder pick leaves the output paths as they were.
+                   Ui.Answer("Cancel")
+                   Act(f, "Set Result Files Path")
                    Assert.Equal(Ui.Folder & "\", f.DataGridView2.Rows(0).Cells(1).Value)
                    Assert.Equal(Ui.Folder & Path.DirectorySeparatorChar, f.DataGridView2.Rows(1).Cells(1).Value)
                End Sub)
@@ -119,12 +138,14 @@ Public Class BatchTests
         Ui.Run(Sub(f)
                    Dim caption As String = f.Text
                    Fill(f, output, "5", "0.9")
+                   f.DataGridView2.Rows(1).Cells(0).Value = Ui.InputFile("batch-first.txt", #1/1/2001#, MainWindowTests.FirstKept)
                    Ui.Answer("Yes")
                    f.Button1.PerformClick()
                    ' The local minimum method gives what Run gives in the main window.
                    Assert.Equal("Date" & vbTab & "Discharge" & vbTab & "Baseflow" & vbTab & "BFI Index" & vbTab, read("1_out.txt")(0))
                    Assert.Equal("2000-12-22" & vbTab & "9" & vbTab & "7.9" & vbTab & "0.88" & vbTab, read("1_out.txt")(3))
-                   Assert.Equal(MainWindowTests.Minima.Length + 2, read("2_out.txt").Length)
+                   Assert.Equal("2001-01-02" & vbTab & "10" & vbTab & "10" & vbTab & "1" & vbTab, read("2_out.txt")(2))
+                   Assert.Equal(MainWindowTests.FirstKept.Length + 2, read("2_out.txt").Length)
                    Assert.Equal(1, f.DataGridView1.Rows.Count)
                    Assert.Equal(22, f.PropertyGridEx1.Item.Count)
                    Assert.Equal(caption, f.Text)
@@ -144,6 +165,31 @@ Public Class BatchTests
                        expected.Add(#12/20/2000#.AddDays(d).ToString("yyyy-MM-dd") & vbTab & b & vbTab)
                    Next
                    Assert.Equal(expected, read("1_out.txt").Take(q.Length + 1))
+
+                   ' The fixed interval gives each day its block's minimum; the last block holds 4 days.
+                   Ui.Answer("Yes")
+                   Ui.Edit(f.PropertyGridEx2, "Filter", "Fixed Interval Method")
+                   Fill(f, output, "7")
+                   Ui.Answer("Yes")
+                   f.Button1.PerformClick()
+                   expected = expected.Take(1).ToList()
+                   For d As Integer = 0 To q.Length - 1
+                       expected.Add(#12/20/2000#.AddDays(d).ToString("yyyy-MM-dd") & vbTab & q.Skip(d - d Mod 7).Take(7).Min().ToString & vbTab)
+                   Next
+                   Assert.Equal(expected, read("1_out.txt").Take(q.Length + 1))
+
+                   ' Chapman's filter keeps baseflow within the discharge with trimming off too.
+                   Ui.Answer("Yes")
+                   Ui.Edit(f.PropertyGridEx2, "Filter", "RDF - Champman Algorithm")
+                   Ui.Edit(f.PropertyGridEx2, "Trim", "False")
+                   Fill(f, output, "0.925")
+                   Dim floods() As Decimal = Ui.Flow(60)
+                   f.DataGridView2.Rows(0).Cells(0).Value = Ui.InputFile("batch-floods.txt", #1/1/2001#, floods)
+                   Ui.Answer("Yes")
+                   f.Button1.PerformClick()
+                   For d As Integer = 0 To floods.Length - 1
+                       Assert.InRange(CDec(read("1_out.txt")(d + 1).Split(CChar(vbTab))(1)), 0, floods(d))
+                   Next
 
                    ' Eckhardt's filter: b = ((1 - BFImax) a b' + (1 - a) BFImax Q) / (1 - a BFImax),
                    ' then capped at Q.

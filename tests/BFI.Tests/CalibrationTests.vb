@@ -21,7 +21,7 @@ Public Class CalibrationTests
     ''' Each method with working parameters, typed in its boxes.
     ''' </summary>
     Private Shared ReadOnly Methods As New Dictionary(Of String, String()) From {
-        {"Local minimum method", {"TextBox1", "5", "TextBox3", "0.9"}}, {"Fixed interval method", {"TextBox4", "5"}},
+        {"Local minimum method", {"TextBox1", "5", "TextBox3", "0.9"}}, {"Fixed interval method", {"TextBox4", "7"}},
         {"Sliding interval method", {"TextBox5", "5"}}, {"RDF - One Parameter Algorithm", {"TextBox2", "0.925"}},
         {"RDF - Two-Parameter Algorithm", {"TextBox13", "0.925", "TextBox12", "0.075"}},
         {"RDF - IHACRES", {"TextBox14", "0.925", "TextBox15", "0.075", "TextBox6", "0.5"}},
@@ -63,6 +63,7 @@ Public Class CalibrationTests
                    c.ListBox1.SelectedIndex = 1
                    c.Button2.PerformClick()
                    Assert.Equal(1, c.TabControl1.SelectedIndex)
+                   Dim year() As Decimal = Days.Skip(31).Take(365).ToArray()
                    For Each method In Methods
                        c.ListBox2.SelectedItem = method.Key
                        Assert.Equal(Array.IndexOf(Methods.Keys.ToArray(), method.Key), c.TabControl2.SelectedIndex)
@@ -77,7 +78,25 @@ Public Class CalibrationTests
                        Dim filled As Integer = Enumerable.Range(0, 365).Count(Function(r) CStr(c.DataGridView1.Rows(r).Cells(2).Value) <> "")
                        Assert.True(filled > 300, method.Key & " filled " & filled)
                        Assert.Equal(365, c.Chart2.Series(1).Points.Count)
+                       For r As Integer = 0 To 364
+                           Dim b As String = CStr(c.DataGridView1.Rows(r).Cells(2).Value)
+                           ' Only the local minimum's interpolation, which is not trimmed here, may pass the discharge.
+                           If b <> "" Then Assert.True(CDec(b) > 0 And (CDec(b) <= year(r) Or method.Key = "Local minimum method"), method.Key & " row " & r & ": " & b)
+                       Next
                    Next
+                   ' The sliding interval gives each day the minimum of the 5 days around it.
+                   c.ListBox2.SelectedItem = "Sliding interval method"
+                   c.Button7.PerformClick()
+                   Assert.Equal(Enumerable.Range(2, 361).Select(Function(r) year.Skip(r - 2).Take(5).Min()), Enumerable.Range(2, 361).Select(Function(r) CDec(c.DataGridView1.Rows(r).Cells(2).Value)))
+
+                   ' The first minimum, 10, is kept when 0.9 times it is below the next one, 10.5.
+                   Dim first() As Decimal = {12, 10, 11, 13, 14, 15, 10.5D}
+                   For r As Integer = 0 To first.Length - 1
+                       c.DataGridView1.Rows(r).Cells(1).Value = first(r)
+                   Next
+                   c.ListBox2.SelectedItem = "Local minimum method"
+                   c.Button7.PerformClick()
+                   Assert.Equal({10D, 10.1D, 10.2D, 10.3D, 10.4D, 10.5D}, Enumerable.Range(1, 6).Select(Function(r) CDec(c.DataGridView1.Rows(r).Cells(2).Value)))
                End Sub)
     End Sub
 
@@ -89,7 +108,12 @@ Public Class CalibrationTests
                    c.TextBox10.Text = "0"
                    Ui.Answer("OK")
                    c.Button7.PerformClick()
-                   Assert.Equal({"Incorect value!"}, Ui.Messages.ToArray())
+                   ' So does an interval that is not a number.
+                   c.ListBox2.SelectedItem = "Fixed interval method"
+                   c.TextBox4.Text = "x"
+                   Ui.Answer("OK")
+                   c.Button7.PerformClick()
+                   Assert.Equal({"Incorect value!", "Incorect value!"}, Ui.Messages.ToArray())
                    Assert.Equal(0, c.Chart2.Series(0).Points.Count)
                    Assert.Equal("Parameters Calibration", c.Text)
                End Sub)

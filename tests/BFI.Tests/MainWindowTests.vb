@@ -86,8 +86,15 @@ Public Class MainWindowTests
                    Assert.Equal(13, f.Chart1.Series(0).Points.Count)
                    Assert.Equal(10.0, f.Chart1.Series(0).Points(0).YValues(0))
                    Assert.Equal(#1/1/2001#.ToShortDateString, f.Chart1.Series(0).Points(0).AxisLabel)
+
+                   ' The first minimum, 10, is kept when 0.9 times it is below the next one, 10.5.
+                   Open(f, Ui.InputFile("first.txt", #1/1/2001#, FirstKept))
+                   f.RunToolStripMenuItem.PerformClick()
+                   Assert.Equal(New Decimal?() {10D, 10.1D, 10.2D, 10.3D, 10.4D, 10.5D}, Enumerable.Range(1, 6).Select(Function(r) Cell(f, r, 2)))
                End Sub)
     End Sub
+
+    Friend Shared ReadOnly FirstKept() As Decimal = {12, 10, 11, 13, 14, 15, 10.5D, 12, 13, 14, 16, 12, 13, 15, 14, 13, 14, 15, 16, 17}
 
     <Fact> Sub FilterChoiceShowsItsParametersAndDecimalsStayInRange()
         Ui.Run(Sub(f)
@@ -106,15 +113,15 @@ Public Class MainWindowTests
     End Sub
 
     ''' <summary>
-    ''' Each filter with working parameters, typed in its entries.
+    ''' Each filter with working parameters, typed in its entries; from Chapman's on, trimming is off.
     ''' </summary>
     Public Shared ReadOnly Filters As New Dictionary(Of String, String()) From {
-        {"Local Minimum Method", {}}, {"Fixed Interval Method", {}}, {"Sliding Interval Method", {}},
+        {"Local Minimum Method", {}}, {"Fixed Interval Method", {"N", "7"}}, {"Sliding Interval Method", {}},
         {"RDF - One-Parameter Algorithm", {"k", "0.925"}},
         {"RDF - Two-Parameter Algorithm", {"k", "0.925", "C", "0.075"}},
         {"RDF - IHACRES", {"k", "0.925", "C", "0.075", "Alpha", "0.5"}},
         {"RDF - BFLOW - Lynie & Holick Algorithm", {"Alpha", "0.925"}},
-        {"RDF - Champman Algorithm", {"Alpha", "0.925"}},
+        {"RDF - Champman Algorithm", {"Alpha", "0.925", "Trim", "False"}},
         {"RDF - Furey & Gupta Algorithm", {"Y", "0.1", "C1", "1", "C3", "0.5", "d", "3"}},
         {"RDF - Eckhardt Algorithm", {"Alpha", "0.98", "BFI(max)", "0.8"}},
         {"RDF - EWMA", {"Alpha", "0.1"}}}
@@ -135,7 +142,7 @@ Public Class MainWindowTests
                            Dim b As Decimal? = Cell(f, r, 2)
                            If Not b.HasValue Then Continue For
                            filled += 1
-                           Assert.True(b <= q, entry.Key & " row " & r)
+                           Assert.True(b <= q And b > 0, entry.Key & " row " & r & ": " & b)
                            If b > 0 Then Assert.InRange(Math.Abs(b.Value / q - Cell(f, r, 3).Value), 0, 0.011D)
                        Next
                        Assert.True(filled > 30, entry.Key & " filled " & filled)
