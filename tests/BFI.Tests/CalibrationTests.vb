@@ -8,6 +8,11 @@ Public Class CalibrationTests
     Private Shared ReadOnly Days() As Decimal = Ui.Flow(400)
 
     ''' <summary>
+    ''' The days of 2002, the year the tests pick second in step one.
+    ''' </summary>
+    Private Shared ReadOnly Year2002() As Decimal = Days.Skip(31).Take(365).ToArray()
+
+    ''' <summary>
     ''' Opens a file from 1 December 2001 to 4 January 2003 and the calibration window on it.
     ''' </summary>
     Private Shared Function Open(ByVal f As BFI.Form1) As BFI.Calibration
@@ -47,12 +52,11 @@ Public Class CalibrationTests
                    Dim c As BFI.Calibration = Open(f)
                    Assert.Equal({"2001", "2002", "2003"}, c.ListBox1.Items.Cast(Of String).ToArray())
                    c.ListBox1.SelectedIndex = 1
-                   Dim year() As Decimal = Days.Skip(31).Take(365).ToArray()
-                   Assert.Equal(year.Length + 1, c.DataGridView1.Rows.Count)
-                   Assert.Equal(year.Select(Function(q) CDbl(q)), c.Chart1.Series(0).Points.Select(Function(p) p.YValues(0)))
-                   Assert.Equal(year.Min().ToString, c.TextBox23.Text)
-                   Assert.Equal(year.Max().ToString, c.TextBox21.Text)
-                   Assert.Equal(Format(year.Average(), "###0.000"), c.TextBox22.Text)
+                   Assert.Equal(Year2002.Length + 1, c.DataGridView1.Rows.Count)
+                   Assert.Equal(Year2002.Select(Function(q) CDbl(q)), c.Chart1.Series(0).Points.Select(Function(p) p.YValues(0)))
+                   Assert.Equal(Year2002.Min().ToString, c.TextBox23.Text)
+                   Assert.Equal(Year2002.Max().ToString, c.TextBox21.Text)
+                   Assert.Equal(Format(Year2002.Average(), "###0.000"), c.TextBox22.Text)
                End Sub)
     End Sub
 
@@ -63,7 +67,6 @@ Public Class CalibrationTests
                    c.ListBox1.SelectedIndex = 1
                    c.Button2.PerformClick()
                    Assert.Equal(1, c.TabControl1.SelectedIndex)
-                   Dim year() As Decimal = Days.Skip(31).Take(365).ToArray()
                    For Each method In Methods
                        c.ListBox2.SelectedItem = method.Key
                        Assert.Equal(Array.IndexOf(Methods.Keys.ToArray(), method.Key), c.TabControl2.SelectedIndex)
@@ -81,18 +84,17 @@ Public Class CalibrationTests
                        For r As Integer = 0 To 364
                            Dim b As String = CStr(c.DataGridView1.Rows(r).Cells(2).Value)
                            ' Only the local minimum's interpolation, which is not trimmed here, may pass the discharge.
-                           If b <> "" Then Assert.True(CDec(b) > 0 And (CDec(b) <= year(r) Or method.Key = "Local minimum method"), method.Key & " row " & r & ": " & b)
+                           If b <> "" Then Assert.True(CDec(b) > 0 And (CDec(b) <= Year2002(r) Or method.Key = "Local minimum method"), method.Key & " row " & r & ": " & b)
                        Next
                    Next
                    ' The sliding interval gives each day the minimum of the 5 days around it.
                    c.ListBox2.SelectedItem = "Sliding interval method"
                    c.Button7.PerformClick()
-                   Assert.Equal(Enumerable.Range(2, 361).Select(Function(r) year.Skip(r - 2).Take(5).Min()), Enumerable.Range(2, 361).Select(Function(r) CDec(c.DataGridView1.Rows(r).Cells(2).Value)))
+                   Assert.Equal(Enumerable.Range(2, 361).Select(Function(r) Year2002.Skip(r - 2).Take(5).Min()), Enumerable.Range(2, 361).Select(Function(r) CDec(c.DataGridView1.Rows(r).Cells(2).Value)))
 
                    ' The first minimum, 10, is kept when 0.9 times it is below the next one, 10.5.
-                   Dim first() As Decimal = {12, 10, 11, 13, 14, 15, 10.5D}
-                   For r As Integer = 0 To first.Length - 1
-                       c.DataGridView1.Rows(r).Cells(1).Value = first(r)
+                   For r As Integer = 0 To 6
+                       c.DataGridView1.Rows(r).Cells(1).Value = MainWindowTests.FirstKept(r)
                    Next
                    c.ListBox2.SelectedItem = "Local minimum method"
                    c.Button7.PerformClick()
