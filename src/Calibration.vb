@@ -6,7 +6,7 @@ Imports System.Windows.Forms.DataVisualization.Charting
 ''' </summary>
 Public Class Calibration
 
-    Private Sub Form6_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Calibration_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' With On Error Resume Next a failing assignment is skipped and the rest of the load still
         ' runs.
         On Error Resume Next

@@ -25,7 +25,7 @@ Partial Class Form1
         Me.BFIIndexDataToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.CloseAMn10ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ProssessingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ProcessingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ParameterCalibrationToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator
         Me.RunToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -124,7 +124,7 @@ Partial Class Form1
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuToolStripMenuItem, Me.ProssessingToolStripMenuItem, Me.GraphToolStripMenuItem, Me.WindowToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuToolStripMenuItem, Me.ProcessingToolStripMenuItem, Me.GraphToolStripMenuItem, Me.WindowToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(707, 24)
@@ -213,12 +213,12 @@ Partial Class Form1
         Me.CloseAMn10ToolStripMenuItem.Size = New System.Drawing.Size(192, 22)
         Me.CloseAMn10ToolStripMenuItem.Text = "&End BFI+ 3.0"
         '
-        'ProssessingToolStripMenuItem
+        'ProcessingToolStripMenuItem
         '
-        Me.ProssessingToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ParameterCalibrationToolStripMenuItem, Me.ToolStripSeparator5, Me.RunToolStripMenuItem, Me.ToolStripSeparator9, Me.LongtermStatisticToolStripMenuItem})
-        Me.ProssessingToolStripMenuItem.Name = "ProssessingToolStripMenuItem"
-        Me.ProssessingToolStripMenuItem.Size = New System.Drawing.Size(70, 20)
-        Me.ProssessingToolStripMenuItem.Text = "&Processing"
+        Me.ProcessingToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ParameterCalibrationToolStripMenuItem, Me.ToolStripSeparator5, Me.RunToolStripMenuItem, Me.ToolStripSeparator9, Me.LongtermStatisticToolStripMenuItem})
+        Me.ProcessingToolStripMenuItem.Name = "ProcessingToolStripMenuItem"
+        Me.ProcessingToolStripMenuItem.Size = New System.Drawing.Size(70, 20)
+        Me.ProcessingToolStripMenuItem.Text = "&Processing"
         '
         'ParameterCalibrationToolStripMenuItem
         '
