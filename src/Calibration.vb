@@ -185,7 +185,6 @@ Public Class Calibration
                     MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                     Exit Sub
                 End If
-                Dim MaxInterv As Integer = CInt(CCount / timecount)
                 Dim QminLow As Integer
                 Dim NoCount As Integer
                 Dim s As Integer
@@ -568,7 +567,6 @@ Public Class Calibration
                         Exit Sub
                     End If
                     Dim Qmin(Vreme) As Decimal
-                    Dim MaxInterv As Integer = CInt(.Rows.Count / Vreme)
                     ' CInt rounds halves to even, so N = 5 gives 2 and N = 7 gives 4.
                     Dim dVreme As Integer = CInt(Vreme / 2)
 

@@ -36,12 +36,9 @@ Partial Public Class Form1
             Dim X1, X3, D, alfa, beta, cosec, ymin, fun, yn, delta, y, f As Decimal
             Dim i, pocet As Integer
             Dim pomoc As Decimal
-            Dim posledni As Integer
 
-            Dim count As Integer
             Dim start As Integer
             Dim den As Integer
-            Dim nodes() As Decimal
             Dim list As List(Of Decimal)
 
             Dim sw As IO.StreamWriter
@@ -185,7 +182,6 @@ Partial Public Class Form1
                     Select Case Me.PropertyGridEx2.Item(0).Value.ToString
                         Case "Local Minimum Method"
                             N = PropertyGridEx1.Item(3).Value
-                            posledni = pocet / N
                             q = 0
                             A = 0
                             With Me.DataGridView1
@@ -609,8 +605,6 @@ Partial Public Class Form1
 
                             With Me.DataGridView1
                                 N = CInt(Me.PropertyGridEx1.Item(6).Value)
-                                ReDim nodes(N)
-                                count = CInt(DataGridView1.Rows.Count / N)
                                 MessageBox.Show(CStr(N))
                                 ' Each day gets the minimum of the rows from N/2 before it to N/2
                                 ' after it. pocet counts the grid's new row, so the last window

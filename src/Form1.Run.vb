@@ -15,7 +15,7 @@ Partial Public Class Form1
         Dim MinN, MaxN, TmpN, NextN As Decimal
         Dim MinQ, MaxQ As Integer
         Dim Da As Date
-        Dim Q, Q2, Qous As Integer
+        Dim Q, Q2 As Integer
         Dim StartN, EndN, W2, W2M As Integer
         Dim A, a1, a2 As Decimal
         Dim Cm, KO, Tau, MiMm, MoMm, Pm As Decimal
@@ -48,7 +48,6 @@ Partial Public Class Form1
         Select Case PropertyGridEx1.Item(0).Value.ToString
             Case "Local Minimum Method"
                 Q2 = CInt(PropertyGridEx1.Item(3).Value)
-                Qous = n / Q2
                 MaxQ = 0
                 MinQ = 0
                 With DataGridView1

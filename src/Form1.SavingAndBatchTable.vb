@@ -13,10 +13,8 @@ Partial Public Class Form1
 
         Me.Cursor = Cursors.WaitCursor
 
-        On Error Resume Next
-        Dim row, colcount As Integer
+        Dim row As Integer
         Dim rowcount As Integer = DataGridView1.Rows.Count - 1
-        colcount = DataGridView1.Columns.Count - 1
         Dim sw As StreamWriter
         Dim SFD1 As SaveFileDialog
         Dim strWrite As String = ""
@@ -36,7 +34,6 @@ Partial Public Class Form1
         ' dialog was cancelled and nothing is written.
         If SFD1.FileName <> "" Then
             Me.Text = "BFI+ 3.0 - Processing..."
-            Dim nn = Me.Text
             ' The file is removed first because AppendText would otherwise add the new rows after
             ' the old contents of an existing file.
             If File.Exists(SFD1.FileName) Then
@@ -82,10 +79,8 @@ Partial Public Class Form1
 
         Me.Cursor = Cursors.WaitCursor
 
-        On Error Resume Next
-        Dim row, colcount As Integer
+        Dim row As Integer
         Dim rowcount As Integer = DataGridView1.Rows.Count - 1
-        colcount = DataGridView1.Columns.Count - 1
         Dim sw As StreamWriter
         Dim SFD1 As SaveFileDialog
         Dim strWrite As String = ""
@@ -103,7 +98,6 @@ Partial Public Class Form1
 
         If SFD1.FileName <> "" Then
             Me.Text = "BFI+ 3.0 - Processing..."
-            Dim nn = Me.Text
             If File.Exists(SFD1.FileName) Then
                 File.Delete(SFD1.FileName)
             End If
@@ -489,12 +483,8 @@ Partial Public Class Form1
                 If OpenFileDialog1.FileName <> "" Then
                     Dim names As String()
                     names = OpenFileDialog1.FileNames
-                    Dim names1 As String()
-                    names1 = OpenFileDialog1.FileNames
-                    Dim cc, ism As Integer
-                    ism = names.Length
-                    i = 0
-                    For i = 0 To ism - 1
+                    Dim cc As Integer
+                    For i = 0 To names.Length - 1
                         DataGridView2.Rows.Add()
                         ' New rows are inserted above the grid's trailing empty row, so the row
                         ' just added is second to last.
