@@ -112,11 +112,11 @@ Public Class Calibration
             Dim Qav As Decimal = CDec(.Rows.Item(0).Cells(1).Value)
             Dim counter As Integer
             For counter = 1 To (.Rows.Count - 2)
-                If (CDec(.Rows.Item(counter).Cells(1).Value) * 1) > Qmax Then
+                If CDec(.Rows.Item(counter).Cells(1).Value) > Qmax Then
                     Qmax = CDec(.Rows.Item(counter).Cells(1).Value)
                 End If
 
-                If (CDec(.Rows.Item(counter).Cells(1).Value) * 1) < Qmin Then
+                If CDec(.Rows.Item(counter).Cells(1).Value) < Qmin Then
                     Qmin = CDec(.Rows.Item(counter).Cells(1).Value)
                 End If
                 Qav = Qav + .Rows.Item(counter).Cells(1).Value
@@ -265,7 +265,7 @@ Public Class Calibration
                                     If z + Z2 >= .Rows.Count - 2 Then Q = -999999.9999998 : Exit For
                                 End If
                             Next
-                            If CDbl(Q) = -999999.9999998 Then .Rows.Item(z).Cells(3).Value = "" : Exit For
+                            If Q = -999999.9999998 Then .Rows.Item(z).Cells(3).Value = "" : Exit For
                             If ((Qn1 * ss) < Qn2) And ((Qn1 * ss) < Q) Then
                                 .Rows.Item(z).Cells(3).Value = .Rows.Item(z).Cells(2).Value
                             End If
@@ -302,7 +302,7 @@ Public Class Calibration
                                     If i >= .Rows.Count - 1 Then Q = -999999.9999998 : Exit For
                                 End If
                             Next
-                            If CDbl(Q) = -999999.9999998 Then Exit For
+                            If Q = -999999.9999998 Then Exit For
                             For i = (QminLowI + 1) To (QminHighI - 1)
                                 ' For example, 2.0 at row 10 and 3.0 at row 14 give 2.25, 2.5 and
                                 ' 2.75 for rows 11 to 13.
@@ -665,7 +665,7 @@ Public Class Calibration
                 Case "Sliding interval method" : .Item(6).Value = TextBox5.Text
                 ' This handler has no On Error, so text that CDbl cannot parse raises an
                 ' exception.
-                Case "RDF - One Parameter Algorithm" : .Item(7).Value = CDbl(TextBox2.Text) * 1
+                Case "RDF - One Parameter Algorithm" : .Item(7).Value = CDbl(TextBox2.Text)
                 Case "RDF - Two-Parameter Algorithm" : .Item(8).Value = TextBox13.Text : .Item(9).Value = TextBox12.Text
                 Case "RDF - IHACRES" : .Item(10).Value = TextBox14.Text : .Item(11).Value = TextBox15.Text : .Item(12).Value = TextBox6.Text
                 Case "RDF - BFOW - Lynie & Holick Algorithm" : .Item(13).Value = TextBox7.Text

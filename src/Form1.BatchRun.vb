@@ -65,7 +65,7 @@ Partial Public Class Form1
                 If IO.File.Exists(DataGridView2.Rows(c).Cells(0).Value.ToString) = True Then
                     Me.Label10.Text = "1"
                     Me.Label13.Text = System.IO.Path.GetFileNameWithoutExtension(DataGridView2.Rows(c).Cells(0).Value.ToString)
-                    Me.ProgressBar2.Value = "1"
+                    Me.ProgressBar2.Value = 1
                     Me.Label12.Text = "Input File Opening..."
                     Me.Text = "BFI+ 3.0 - Input File Opening..."
 
@@ -83,7 +83,7 @@ Partial Public Class Form1
 
                 If Result_Existence_input = True Then
                     Me.Label10.Text = "2"
-                    Me.ProgressBar2.Value = "2"
+                    Me.ProgressBar2.Value = 2
                     Me.Label12.Text = "Filter Setting..."
                     Me.Text = "BFI+ 3.0 - Filter Setting..."
 
@@ -169,7 +169,7 @@ Partial Public Class Form1
 
                 If Result_Existence_input = True Then
                     Me.Label10.Text = "3"
-                    Me.ProgressBar2.Value = "3"
+                    Me.ProgressBar2.Value = 3
                     Me.Label12.Text = "Baseflow Calculating..."
                     Me.Text = "BFI+ 3.0 - Baseflow Calculating..."
                     Application.DoEvents()
@@ -265,7 +265,7 @@ Partial Public Class Form1
                                         ' A marked next minimum means this is the last block
                                         ' minimum of the series. It is never kept as a turning
                                         ' point, and the whole turning-point loop ends here.
-                                        If Convert.ToDouble(D) = CDec(-999999.9999998) Then .Rows(j).Cells(3).Value = "" : Exit For
+                                        If D = CDec(-999999.9999998) Then .Rows(j).Cells(3).Value = "" : Exit For
 
                                         'pokud Xj před daty, zpetne
                                         If (X1 * f) < X3 And (X1 * f) < D Then
@@ -305,7 +305,7 @@ Partial Public Class Form1
                                                 End If
                                             End If
                                         Next
-                                        If Convert.ToDouble(X3) = CDec(-999999.9999998) Then Exit For
+                                        If X3 = CDec(-999999.9999998) Then Exit For
                                         For k = q + 1 To p - 1
                                             ' Linear interpolation between turning points at rows
                                             ' q and p. Example: 10 at row 4 and 16 at row 10 give
@@ -662,7 +662,7 @@ Partial Public Class Form1
                 If Result_Existence_input = True Then
 
                     Me.Label10.Text = "4"
-                    Me.ProgressBar2.Value = "4"
+                    Me.ProgressBar2.Value = 4
                     Me.Label12.Text = "Results trimming..."
                     Me.Text = "BFI+ 3.0 - Results trimming..."
                     Application.DoEvents()
@@ -687,7 +687,7 @@ Partial Public Class Form1
                     End With
 
                     Me.Label10.Text = "5"
-                    Me.ProgressBar2.Value = "5"
+                    Me.ProgressBar2.Value = 5
                     Me.Label12.Text = "BFI index calculating..."
                     Me.Text = "BFI+ 3.0 - BFI index calculating..."
                     Application.DoEvents()
@@ -710,7 +710,7 @@ Partial Public Class Form1
                 If Result_Existence_input = True Then
 
                     Me.Label10.Text = "6"
-                    Me.ProgressBar2.Value = "6"
+                    Me.ProgressBar2.Value = 6
                     Me.Label12.Text = "Results Rounding..."
                     Me.Text = "BFI+ 3.0 - Results Rounding..."
                     Application.DoEvents()
@@ -735,7 +735,7 @@ Partial Public Class Form1
                 If Result_Existence_input = True Then
 
                     Me.Label10.Text = "7"
-                    Me.ProgressBar2.Value = "7"
+                    Me.ProgressBar2.Value = 7
                     Me.Label12.Text = "Results Saving..."
                     Me.Text = "BFI+ 3.0 - Results Saving..."
                     Application.DoEvents()
@@ -752,7 +752,7 @@ Partial Public Class Form1
                     strLine = ""
                     ' The output path is the two cells joined as they stand, with no separator
                     ' added.
-                    soubor1 = CStr(DataGridView2.Rows(c).Cells(1).Value & DataGridView2.Rows(c).Cells(2).Value)
+                    soubor1 = DataGridView2.Rows(c).Cells(1).Value & DataGridView2.Rows(c).Cells(2).Value
 
                     If soubor1 <> "" Then
                         ' An existing output file is deleted first, so AppendText starts an empty
@@ -887,8 +887,8 @@ Partial Public Class Form1
                 .Rows.Add()
                 ' Rows.Add inserts before the grid's trailing new row, so Count - 2 is
                 ' the row just added. Cells receive the text as read, not numbers.
-                .Rows(.Rows.Count - 2).Cells(0).Value = text(0).ToString 'alokace prvnimu prvku
-                .Rows(.Rows.Count - 2).Cells(1).Value = text(1).ToString  'alokace druhemu prvku
+                .Rows(.Rows.Count - 2).Cells(0).Value = text(0) 'alokace prvnimu prvku
+                .Rows(.Rows.Count - 2).Cells(1).Value = text(1)  'alokace druhemu prvku
                 line = sr.ReadLine()
             End While
         End With
@@ -913,19 +913,19 @@ Partial Public Class Form1
             .Item(.Item.Count - 1).Value = True
 
             .Item.Add("Decimals", New Integer, False, "2. Results Processing", "Parameter for setting of decimal places in results (from 0 to 10).", True)
-            .Item(.Item.Count - 1).Value = CInt(2)
+            .Item(.Item.Count - 1).Value = 2
 
             .Item.Add("N", New Integer, False, "3. Filter", "Local Minimum Method - Number of Days", True)
-            .Item(.Item.Count - 1).Value = CInt(5)
+            .Item(.Item.Count - 1).Value = 5
 
             .Item.Add("f", New Decimal, False, "3. Filter", "Local Minimum Method - Turning Point Test Factor", True)
             .Item(.Item.Count - 1).Value = 0.9
 
             .Item.Add("N", New Integer, False, "3. Filter", "Fixed Interval Method - Number of Days", False)
-            .Item(.Item.Count - 1).Value = CInt(5)
+            .Item(.Item.Count - 1).Value = 5
 
             .Item.Add("N", New Integer, False, "3. Filter", "Sliding Interval Method - Number of Days", False)
-            .Item(.Item.Count - 1).Value = CInt(5)
+            .Item(.Item.Count - 1).Value = 5
 
             .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - One-Parameter Algorithm - Filter coeficient", False)
             .Item.Add("k", New Decimal, False, "3. Filter", "Recursive Digital Filter - Two-Parameter Algorithm - Filter coeficient", False)

@@ -65,7 +65,7 @@ Partial Public Class Form1
         End If
         ' OpenFileDialog1 is also used by the batch import and the cell double-click, so the title
         ' shows whichever file name that dialog last held. This line runs after a cancel as well.
-        Me.Text = "BFI+ 3.0 - " + Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName.ToString)
+        Me.Text = "BFI+ 3.0 - " + Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
 
         Me.Cursor = Cursors.Default
 
@@ -123,7 +123,7 @@ Partial Public Class Form1
             sw.Flush()
             sw.Close()
         End If
-        Me.Text = "BFI+ 3.0 - " + Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName.ToString)
+        Me.Text = "BFI+ 3.0 - " + Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
 
         Me.Cursor = Cursors.Default
 
@@ -468,7 +468,7 @@ Partial Public Class Form1
         ' picked twice, while the text is still blank.
         Dim ComboString As String = ComboBox3.GetItemText(ComboBox3.SelectedItem)
         Dim i, ii As Integer
-        Select Case ComboString.ToString
+        Select Case ComboString
             Case "Import Input Files"
 
                 OpenFileDialog1.Filter = "Text Files (*.txt)|*.txt"
@@ -559,7 +559,7 @@ Partial Public Class Form1
                 ' The search starts at 3 because columns 0 to 2 are the file columns, never
                 ' coefficients.
                 For iii = 3 To DataGridView2.Columns.Count - 1
-                    If DataGridView2.Columns(iii).Name.ToString = ComboString.ToString Then
+                    If DataGridView2.Columns(iii).Name = ComboString Then
                         iv = iii
                         Exit For
                     End If
@@ -612,7 +612,7 @@ Partial Public Class Form1
             DataGridView2.Rows(rowx).Cells(0).Value = OpenFileDialog1.FileName
 
             Dim temp4 As String
-            Dim temp3 As String() = Split(OpenFileDialog1.FileName.ToString, Path.DirectorySeparatorChar)
+            Dim temp3 As String() = Split(OpenFileDialog1.FileName, Path.DirectorySeparatorChar)
             DataGridView2.Rows(rowx).Cells(2).Value = "Out_" + temp3(UBound(temp3))
 
             temp = OpenFileDialog1.FileName
