@@ -217,7 +217,7 @@ Public Class Calibration
                 End With
 
                 'filtr 1
-                Dim ss As Decimal = CDec(TextBox3.Text)
+                Dim f As Decimal = CDec(TextBox3.Text)
                 ' The first marked minimum is kept only when f times it is below the second. With
                 ' f = 0.9, 2.0 is kept against a next minimum of 2.1, since 1.8 < 2.1.
                 With DataGridView1
@@ -234,7 +234,7 @@ Public Class Calibration
                             Exit For
                         End If
                     Next
-                    If (.Rows.Item(s).Cells(2).Value * ss) < .Rows.Item(QminHigh).Cells(2).Value Then
+                    If (.Rows.Item(s).Cells(2).Value * f) < .Rows.Item(QminHigh).Cells(2).Value Then
                         .Rows.Item(s).Cells(3).Value = .Rows.Item(s).Cells(2).Value
                     End If
                 End With
@@ -266,7 +266,7 @@ Public Class Calibration
                                 End If
                             Next
                             If Q = -999999.9999998 Then .Rows.Item(z).Cells(3).Value = "" : Exit For
-                            If ((Qn1 * ss) < Qn2) And ((Qn1 * ss) < Q) Then
+                            If ((Qn1 * f) < Qn2) And ((Qn1 * f) < Q) Then
                                 .Rows.Item(z).Cells(3).Value = .Rows.Item(z).Cells(2).Value
                             End If
                         End If
@@ -456,11 +456,11 @@ Public Class Calibration
                 With DataGridView1
                     Dim c As Decimal = CDec(TextBox16.Text)
                     Dim k As Decimal = CDec(TextBox17.Text)
-                    Dim whd As Decimal = CDec(TextBox19.Text)
+                    Dim c3 As Decimal = CDec(TextBox19.Text)
                     ' The lag d is held as x = d - 1, so d must be above 1 to pass the check
                     ' below.
                     Dim x As Decimal = CDec(CDbl(TextBox18.Text) - 1)
-                    If c < 0 Or c = 0 Or k < 0 Or k = 0 Or whd < 0 Or whd = 0 Or x < 0 Or x = 0 Then
+                    If c < 0 Or c = 0 Or k < 0 Or k = 0 Or c3 < 0 Or c3 = 0 Or x < 0 Or x = 0 Then
                         Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
@@ -469,14 +469,14 @@ Public Class Calibration
                     Qn = Nothing
                     Qn1 = Nothing
                     Br = Nothing
-                    .Rows.Item(0).Cells(2).Value = ((1 - c) * Qn1) + ((c * (whd / k)) * (Qn - Br))
+                    .Rows.Item(0).Cells(2).Value = ((1 - c) * Qn1) + ((c * (c3 / k)) * (Qn - Br))
                     ' The first x + 1 rows run with zero lagged terms only to seed the recursion;
                     ' they are blanked at the end.
                     For counter = 1 To x
                         Qn = Nothing
                         Qn1 = .Rows.Item(counter - 1).Cells(2).Value
                         Br = Nothing
-                        .Rows.Item(counter).Cells(2).Value = ((1 - c) * Qn1) + ((c * (whd / k)) * (Qn - Br))
+                        .Rows.Item(counter).Cells(2).Value = ((1 - c) * Qn1) + ((c * (c3 / k)) * (Qn - Br))
                     Next
                     ' From row x + 1 on, the recursion uses the discharge and baseflow d rows
                     ' back; with d = 2, row 5 reads row 3.
@@ -484,7 +484,7 @@ Public Class Calibration
                         Qn = .Rows.Item(counter - 1 - (x)).Cells(1).Value
                         Qn1 = .Rows.Item(counter - 1).Cells(2).Value
                         Br = .Rows.Item(counter - 1 - (x)).Cells(2).Value
-                        .Rows.Item(counter).Cells(2).Value = ((1 - c) * Qn1) + ((c * (whd / k)) * (Qn - Br))
+                        .Rows.Item(counter).Cells(2).Value = ((1 - c) * Qn1) + ((c * (c3 / k)) * (Qn - Br))
                     Next
                     For counter = 0 To (CCount - 1)
                         If .Rows.Item(counter).Cells(2).Value * 1 > (.Rows.Item(counter).Cells(1).Value * 1) Then .Rows.Item(counter).Cells(2).Value = .Rows.Item(counter).Cells(1).Value
@@ -501,8 +501,8 @@ Public Class Calibration
 
                 With DataGridView1
                     Dim k As Decimal = CDec(TextBox20.Text)
-                    Dim whd As Decimal = CDec(TextBox9.Text)
-                    If k < 0 Or k = 0 Or whd < 0 Or whd = 0 Then
+                    Dim BFImax As Decimal = CDec(TextBox9.Text)
+                    If k < 0 Or k = 0 Or BFImax < 0 Or BFImax = 0 Then
                         Cursor = Cursors.Default : Me.Text = tx
                         MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+")
                         Exit Sub
@@ -511,11 +511,11 @@ Public Class Calibration
                     Br = Nothing
                     ' With α = 0.98 and BFImax = 0.8 the divisor is 1 - 0.784 = 0.216, so b0 =
                     ' 0.02 × 0.8 × Q0 / 0.216, about 0.074 × Q0.
-                    .Rows.Item(0).Cells(2).Value = (((1 - whd) * k * Br) + ((1 - k) * whd * Qn)) / (1 - (k * whd))
+                    .Rows.Item(0).Cells(2).Value = (((1 - BFImax) * k * Br) + ((1 - k) * BFImax * Qn)) / (1 - (k * BFImax))
                     For counter = 1 To CCount
                         Qn = CDec(.Rows.Item(counter).Cells(1).Value)
                         Br = CDec(.Rows.Item(counter - 1).Cells(2).Value)
-                        .Rows.Item(counter).Cells(2).Value = (((1 - whd) * k * Br) + ((1 - k) * whd * Qn)) / (1 - (k * whd))
+                        .Rows.Item(counter).Cells(2).Value = (((1 - BFImax) * k * Br) + ((1 - k) * BFImax * Qn)) / (1 - (k * BFImax))
                     Next
                     For counter = 0 To (CCount - 1)
                         If .Rows.Item(counter).Cells(2).Value * 1 > (.Rows.Item(counter).Cells(1).Value * 1) Then

@@ -247,7 +247,7 @@ Partial Public Class Form1
     Private Sub LongtermStatisticToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LongtermStatisticToolStripMenuItem.Click
         On Error Resume Next
         ' The caption is saved so it can be restored after processing.
-        Dim y As String = Me.Text
+        Dim TextCacher As String = Me.Text
         Me.Text = "BFI+ 3.0 - Processing..."
         Me.Cursor = Cursors.WaitCursor
         Long_term_Statistic.DataGridView1.Rows.Clear()
@@ -315,6 +315,6 @@ Partial Public Class Form1
         End With
         Long_term_Statistic.Show()
         Me.Cursor = Cursors.Default
-        Me.Text = y
+        Me.Text = TextCacher
     End Sub
 End Class

@@ -12,8 +12,8 @@ Partial Public Class Form1
         If DataGridView1.Rows.Count < 3 Then MsgBox("No data for calculations.", MsgBoxStyle.Exclamation): Exit Sub
         Dim i, k, l, n1, n As Integer
         Dim Mi, Mo As Decimal
-        Dim MinN, MaxN, TmpN, NextN As Decimal
-        Dim MinQ, MaxQ As Integer
+        Dim MinN, BlockMin, TmpN, NextN As Decimal
+        Dim BlockRows, BlockMinRow As Integer
         Dim Da As Date
         Dim Q, Q2 As Integer
         Dim StartN, EndN, W2, W2M As Integer
@@ -34,8 +34,7 @@ Partial Public Class Form1
         Text = "BFI+ 3.0 - Calculating..."
 
 
-        '***__Simbol__***
-        Dim Vb As Decimal
+        Dim f As Decimal
 
         n = DataGridView1.Rows.Count
 
@@ -48,30 +47,30 @@ Partial Public Class Form1
         Select Case PropertyGridEx1.Item(0).Value.ToString
             Case "Local Minimum Method"
                 Q2 = CInt(PropertyGridEx1.Item(3).Value)
-                MaxQ = 0
-                MinQ = 0
+                BlockMinRow = 0
+                BlockRows = 0
                 With DataGridView1
-                    ' MaxN holds the running minimum of the current block of Q2 rows and MaxQ
-                    ' holds its row. When a block ends, that minimum is written to column 2 at the
-                    ' row where it occurred. With Q2 = 5, the rows 0-4 and 5-9 each leave one
-                    ' value.
-                    MaxN = .Rows(0).Cells(1).Value
+                    ' BlockMin holds the running minimum of the current block of Q2 rows and
+                    ' BlockMinRow holds its row. When a block ends, that minimum is written to column
+                    ' 2 at the row where it occurred. With Q2 = 5, the rows 0-4 and 5-9 each leave
+                    ' one value.
+                    BlockMin = .Rows(0).Cells(1).Value
                     For i = 0 To .Rows.Count - 1
-                        MinQ += 1
-                        If MaxN > .Rows(i).Cells(1).Value Then MaxN = .Rows(i).Cells(1).Value: MaxQ = i
-                        If MinQ + 1 > Q2 Then
-                            MinQ = 0
-                            .Rows(MaxQ).Cells(2).Value = MaxN
-                            MaxN = .Rows(i + 1).Cells(1).Value
-                            MaxQ = i + 1
+                        BlockRows += 1
+                        If BlockMin > .Rows(i).Cells(1).Value Then BlockMin = .Rows(i).Cells(1).Value: BlockMinRow = i
+                        If BlockRows + 1 > Q2 Then
+                            BlockRows = 0
+                            .Rows(BlockMinRow).Cells(2).Value = BlockMin
+                            BlockMin = .Rows(i + 1).Cells(1).Value
+                            BlockMinRow = i + 1
                         End If
                     Next
                 End With
 
-                ' A block minimum is kept as a turning point only when it times Vb is below both
-                ' neighbouring minima. With Vb = 0.9, a minimum of 10 between 12 and 11 is kept,
+                ' A block minimum is kept as a turning point only when it times f is below both
+                ' neighbouring minima. With f = 0.9, a minimum of 10 between 12 and 11 is kept,
                 ' since 9 < 11 and 9 < 12.
-                Vb = PropertyGridEx1.Item(4).Value
+                f = PropertyGridEx1.Item(4).Value
                 With DataGridView1
                     For i = 0 To .Rows.Count - 1
                         If .Rows(i).Cells(2).Value <> "" Then StartN = i: Exit For
@@ -81,7 +80,7 @@ Partial Public Class Form1
                     Next
                     ' The first minimum has no predecessor, so it is compared with the next
                     ' minimum only.
-                    If .Rows(StartN).Cells(2).Value * Vb < .Rows(EndN).Cells(2).Value Then .Rows(StartN).Cells(3).Value = .Rows(StartN).Cells(2).Value
+                    If .Rows(StartN).Cells(2).Value * f < .Rows(EndN).Cells(2).Value Then .Rows(StartN).Cells(3).Value = .Rows(StartN).Cells(2).Value
                 End With
 
                 With DataGridView1
@@ -99,7 +98,7 @@ Partial Public Class Form1
                             ' When there is no later minimum, the scan stops and this row gets no
                             ' turning point.
                             If NextN = -999999.9999998 Then .Rows(i).Cells(3).Value = "" : Exit For
-                            If MinN * Vb < TmpN And MinN * Vb < NextN Then .Rows(i).Cells(3).Value = .Rows(i).Cells(2).Value
+                            If MinN * f < TmpN And MinN * f < NextN Then .Rows(i).Cells(3).Value = .Rows(i).Cells(2).Value
                         End If
                     Next
                 End With

@@ -483,33 +483,33 @@ Partial Public Class Form1
                 If OpenFileDialog1.FileName <> "" Then
                     Dim names As String()
                     names = OpenFileDialog1.FileNames
-                    Dim cc As Integer
+                    Dim rowIndex As Integer
                     For i = 0 To names.Length - 1
                         DataGridView2.Rows.Add()
                         ' New rows are inserted above the grid's trailing empty row, so the row
                         ' just added is second to last.
-                        cc = DataGridView2.Rows.Count - 2
+                        rowIndex = DataGridView2.Rows.Count - 2
 
-                        Dim temp, temp4 As String
-                        Dim temp3 As String()
-                        DataGridView2.Rows(cc).Cells(0).Value = names(i)
+                        Dim inputFile, resultName As String
+                        Dim nameParts As String()
+                        DataGridView2.Rows(rowIndex).Cells(0).Value = names(i)
 
 
                         ' The last piece after splitting on the directory separator is the bare
                         ' file name. It gets the "Out_" prefix to form the default result name.
-                        temp3 = Split(names(i), Path.DirectorySeparatorChar)
-                        DataGridView2.Rows(cc).Cells(2).Value = "Out_" + temp3(UBound(temp3))
+                        nameParts = Split(names(i), Path.DirectorySeparatorChar)
+                        DataGridView2.Rows(rowIndex).Cells(2).Value = "Out_" + nameParts(UBound(nameParts))
 
-                        temp4 = DataGridView2.Rows(cc).Cells(2).Value
+                        resultName = DataGridView2.Rows(rowIndex).Cells(2).Value
 
-                        temp = DataGridView2.Rows(cc).Cells(0).Value
+                        inputFile = DataGridView2.Rows(rowIndex).Cells(0).Value
                         ' The +4 cancels the "Out_" prefix, leaving the input path minus its file
                         ' name. For "C:\data\a.txt" (13 chars) and "Out_a.txt" (9 chars) this
                         ' keeps 13 - 9 + 4 = 8 chars, giving "C:\data\". Changing the prefix
                         ' length means changing the 4.
-                        DataGridView2.Rows(cc).Cells(1).Value = temp.Substring(0, temp.Length - temp4.Length + 4)
+                        DataGridView2.Rows(rowIndex).Cells(1).Value = inputFile.Substring(0, inputFile.Length - resultName.Length + 4)
 
-                        DataGridView2.Rows(cc).Selected = True
+                        DataGridView2.Rows(rowIndex).Selected = True
 
                     Next
 
@@ -539,14 +539,14 @@ Partial Public Class Form1
 
             Case Is = "Set Result Files Name"
 
-                Dim two As String
+                Dim outputName As String
 
-                two = InputBox("Insert the Output File Name.")
-                If two <> "" Then
+                outputName = InputBox("Insert the Output File Name.")
+                If outputName <> "" Then
                     For ii = 0 To DataGridView2.Rows.Count - 2
                         ' Rows are numbered from 1 so every result name differs. Entering
                         ' "res.txt" gives "1_res.txt", "2_res.txt" and so on.
-                        DataGridView2.Rows(ii).Cells(2).Value = CStr(ii + 1) & "_" & two
+                        DataGridView2.Rows(ii).Cells(2).Value = CStr(ii + 1) & "_" & outputName
 
                     Next
                     DataGridView2.SelectAll()
@@ -554,23 +554,23 @@ Partial Public Class Form1
 
             Case Else
 
-                Dim iii, iv As Integer
+                Dim iii, coefficientColumn As Integer
 
                 ' The search starts at 3 because columns 0 to 2 are the file columns, never
                 ' coefficients.
                 For iii = 3 To DataGridView2.Columns.Count - 1
                     If DataGridView2.Columns(iii).Name = ComboString Then
-                        iv = iii
+                        coefficientColumn = iii
                         Exit For
                     End If
                 Next
 
-                Dim three As Decimal
-                three = InputBox("Insert the value for selected coeficient.")
+                Dim coefficient As Decimal
+                coefficient = InputBox("Insert the value for selected coeficient.")
 
-                If three > 0 Then
+                If coefficient > 0 Then
                     For iii = 0 To DataGridView2.Rows.Count - 1
-                        DataGridView2.Rows(iii).Cells(iv).Value = three
+                        DataGridView2.Rows(iii).Cells(coefficientColumn).Value = coefficient
                     Next
 
                     DataGridView2.SelectAll()
@@ -597,7 +597,7 @@ Partial Public Class Form1
         rowx = e.RowIndex
         Dim colx As Integer
         colx = e.ColumnIndex
-        Dim temp As String
+        Dim selected As String
         ' The double-click may have put the cell in edit mode; ending it first keeps its old text
         ' from being written back over the file or folder picked below.
         DataGridView2.EndEdit()
@@ -611,16 +611,16 @@ Partial Public Class Form1
 
             DataGridView2.Rows(rowx).Cells(0).Value = OpenFileDialog1.FileName
 
-            Dim temp4 As String
-            Dim temp3 As String() = Split(OpenFileDialog1.FileName, Path.DirectorySeparatorChar)
-            DataGridView2.Rows(rowx).Cells(2).Value = "Out_" + temp3(UBound(temp3))
+            Dim resultName As String
+            Dim nameParts As String() = Split(OpenFileDialog1.FileName, Path.DirectorySeparatorChar)
+            DataGridView2.Rows(rowx).Cells(2).Value = "Out_" + nameParts(UBound(nameParts))
 
-            temp = OpenFileDialog1.FileName
-            temp4 = DataGridView2.Rows(rowx).Cells(2).Value
+            selected = OpenFileDialog1.FileName
+            resultName = DataGridView2.Rows(rowx).Cells(2).Value
 
             ' Same derivation as on import: the +4 undoes the "Out_" prefix, so the folder part of
             ' the input path remains, ending with a backslash.
-            DataGridView2.Rows(rowx).Cells(1).Value = temp.Substring(0, temp.Length - temp4.Length + 4)
+            DataGridView2.Rows(rowx).Cells(1).Value = selected.Substring(0, selected.Length - resultName.Length + 4)
 
         ElseIf colx = 1 Then
 
@@ -631,10 +631,10 @@ Partial Public Class Form1
             End If
             If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Me.Cursor = Cursors.Default : Exit Sub
 
-            temp = FolderBrowserDialog1.SelectedPath
+            selected = FolderBrowserDialog1.SelectedPath
 
             ' The backslash is appended so the path ends like the ones set elsewhere.
-            DataGridView2.Rows(rowx).Cells(1).Value = temp + "\"
+            DataGridView2.Rows(rowx).Cells(1).Value = selected + "\"
 
         End If
 
