@@ -21,7 +21,7 @@ Partial Public Class Form1
         Dim Cm, KO, Tau, MiMm, MoMm, Pm As Decimal
         Dim Casec, QCasec, QCasecPre, QCasecPreMin As Decimal
         Dim Du, Qo, Bq, Ndel, Qif, zeroQ, zeroQb As Decimal
-        Dim BFImax, a_param, mux, Muxb As Decimal
+        Dim Alpha, BFImax, mux, Muxb As Decimal
         Dim N2, Mn As Decimal
         Dim l1 As Integer
         Dim MinList As List(Of Decimal)
@@ -298,18 +298,17 @@ Partial Public Class Form1
                 End With
             Case "RDF - Eckhardt Algorithm"
                 With DataGridView1
-                    BFImax = CDec(PropertyGridEx1.Item(19).Value)
-                    a_param = CDec(PropertyGridEx1.Item(20).Value)
-                    If BFImax < 0 Or BFImax = 0 Or a_param < 0 Or a_param = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
+                    Alpha = CDec(PropertyGridEx1.Item(19).Value)
+                    BFImax = CDec(PropertyGridEx1.Item(20).Value)
+                    If Alpha < 0 Or Alpha = 0 Or BFImax < 0 Or BFImax = 0 Then Me.Cursor = Cursors.Default : Text = _Text : MsgBox("Incorect value!", MsgBoxStyle.Critical, "BFI+") : Exit Sub
                     mux = .Rows(0).Cells(1).Value
                     Muxb = 0
-                    ' BFImax holds the Alpha entry and a_param the BFI(max) entry, so this is Eckhardt's
-                    ' filter: Alpha 0.98 and BFI(max) 0.8 give b0 = 0.02*0.8*Q0/0.216 ≈ 0.074 * Q0.
-                    .Rows(0).Cells(2).Value = (((1 - a_param) * BFImax * Muxb) + ((1 - BFImax) * a_param * mux)) / (1 - (BFImax * a_param))
+                    ' Eckhardt's filter: Alpha 0.98 and BFI(max) 0.8 give b0 = 0.02*0.8*Q0/0.216 ≈ 0.074 * Q0.
+                    .Rows(0).Cells(2).Value = (((1 - BFImax) * Alpha * Muxb) + ((1 - Alpha) * BFImax * mux)) / (1 - (Alpha * BFImax))
                     For i = 1 To n
                         mux = .Rows(i).Cells(1).Value
                         Muxb = .Rows(i - 1).Cells(2).Value
-                        .Rows(i).Cells(2).Value = (((1 - a_param) * BFImax * Muxb) + ((1 - BFImax) * a_param * mux)) / (1 - (BFImax * a_param))
+                        .Rows(i).Cells(2).Value = (((1 - BFImax) * Alpha * Muxb) + ((1 - Alpha) * BFImax * mux)) / (1 - (Alpha * BFImax))
                     Next
                     For i = 0 To n - 1
                         If .Rows(i).Cells(2).Value * 1 > .Rows(i).Cells(1).Value * 1 Then .Rows(i).Cells(2).Value = .Rows(i).Cells(1).Value
